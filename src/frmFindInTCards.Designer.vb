@@ -1,0 +1,94 @@
+Partial Class frmFindInTCards
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txtSearch As System.Windows.Forms.TextBox
+    Friend WithEvents btnAccept As System.Windows.Forms.Button
+    Friend WithEvents btnHelp As System.Windows.Forms.Button
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.txtSearch = New System.Windows.Forms.TextBox
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.btnAccept = New System.Windows.Forms.Button
+        Me.btnCancel = New System.Windows.Forms.Button
+        Me.btnHelp = New System.Windows.Forms.Button
+        Me.SuspendLayout()
+        '
+        'txtSearch
+        '
+        Me.txtSearch.Location = New System.Drawing.Point(92, 24)
+        Me.txtSearch.Name = "txtSearch"
+        Me.txtSearch.Size = New System.Drawing.Size(184, 20)
+        Me.txtSearch.TabIndex = 0
+        Me.txtSearch.Text = ""
+        '
+        'Label1
+        '
+        Me.Label1.Location = New System.Drawing.Point(52, 24)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(32, 23)
+        Me.Label1.TabIndex = 1
+        Me.Label1.Text = "Find"
+        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'btnAccept
+        '
+        Me.btnAccept.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.btnAccept.Location = New System.Drawing.Point(27, 64)
+        Me.btnAccept.Name = "btnAccept"
+        Me.btnAccept.TabIndex = 1
+        Me.btnAccept.Text = "&Accept"
+        '
+        'btnCancel
+        '
+        Me.btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnCancel.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.btnCancel.Location = New System.Drawing.Point(127, 64)
+        Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.TabIndex = 2
+        Me.btnCancel.Text = "&Cancel"
+        '
+        'btnHelp
+        '
+        Me.btnHelp.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.btnHelp.Location = New System.Drawing.Point(227, 64)
+        Me.btnHelp.Name = "btnHelp"
+        Me.btnHelp.TabIndex = 3
+        Me.btnHelp.Text = "&Help"
+        '
+        'frmFindInTCards
+        '
+        Me.AcceptButton = Me.btnAccept
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.CancelButton = Me.btnCancel
+        Me.ClientSize = New System.Drawing.Size(328, 110)
+        Me.Controls.Add(Me.btnHelp)
+        Me.Controls.Add(Me.btnCancel)
+        Me.Controls.Add(Me.btnAccept)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.txtSearch)
+        Me.Name = "frmFindInTCards"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = " Find In T-Cards"
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class

@@ -1,0 +1,109 @@
+Partial Class frmSearchLog
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    Friend WithEvents txtSearch As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents btnAccept As System.Windows.Forms.Button
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents btnHelp As System.Windows.Forms.Button
+    Friend WithEvents mnuClearHighlight As System.Windows.Forms.Button
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.txtSearch = New System.Windows.Forms.TextBox
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.btnAccept = New System.Windows.Forms.Button
+        Me.btnCancel = New System.Windows.Forms.Button
+        Me.btnHelp = New System.Windows.Forms.Button
+        Me.mnuClearHighlight = New System.Windows.Forms.Button
+        Me.SuspendLayout()
+        '
+        'txtSearch
+        '
+        Me.txtSearch.Location = New System.Drawing.Point(136, 24)
+        Me.txtSearch.Name = "txtSearch"
+        Me.txtSearch.Size = New System.Drawing.Size(184, 20)
+        Me.txtSearch.TabIndex = 0
+        Me.txtSearch.Text = ""
+        '
+        'Label1
+        '
+        Me.Label1.Location = New System.Drawing.Point(96, 24)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(32, 23)
+        Me.Label1.TabIndex = 1
+        Me.Label1.Text = "Find"
+        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'btnAccept
+        '
+        Me.btnAccept.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.btnAccept.Location = New System.Drawing.Point(22, 64)
+        Me.btnAccept.Name = "btnAccept"
+        Me.btnAccept.Size = New System.Drawing.Size(81, 23)
+        Me.btnAccept.TabIndex = 1
+        Me.btnAccept.Text = "&Accept"
+        '
+        'btnCancel
+        '
+        Me.btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnCancel.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.btnCancel.Location = New System.Drawing.Point(216, 64)
+        Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.Size = New System.Drawing.Size(81, 23)
+        Me.btnCancel.TabIndex = 3
+        Me.btnCancel.Text = "&Cancel"
+        '
+        'btnHelp
+        '
+        Me.btnHelp.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.btnHelp.Location = New System.Drawing.Point(313, 64)
+        Me.btnHelp.Name = "btnHelp"
+        Me.btnHelp.Size = New System.Drawing.Size(81, 23)
+        Me.btnHelp.TabIndex = 4
+        Me.btnHelp.Text = "&Help"
+        '
+        'mnuClearHighlight
+        '
+        Me.mnuClearHighlight.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.mnuClearHighlight.Location = New System.Drawing.Point(119, 64)
+        Me.mnuClearHighlight.Name = "mnuClearHighlight"
+        Me.mnuClearHighlight.Size = New System.Drawing.Size(81, 23)
+        Me.mnuClearHighlight.TabIndex = 2
+        Me.mnuClearHighlight.Text = "Clear Highligh&t"
+        '
+        'frmSearchLog
+        '
+        Me.AcceptButton = Me.btnAccept
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.CancelButton = Me.btnCancel
+        Me.ClientSize = New System.Drawing.Size(416, 110)
+        Me.Controls.Add(Me.mnuClearHighlight)
+        Me.Controls.Add(Me.btnHelp)
+        Me.Controls.Add(Me.btnCancel)
+        Me.Controls.Add(Me.btnAccept)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.txtSearch)
+        Me.Name = "frmSearchLog"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = " Find In Log"
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class
