@@ -9,12 +9,13 @@ Imports System.Windows.Forms
 Public Class Globals
 
 #Region "Constants"
-  Public Enum SearchBy
+  Public Enum SearchByEnum
     Agency
     Name
     KindOfResource
     Qualifications
-    SkillsEquipment
+    SkillsAndEquipment
+    SkillAndQualifications = -1
   End Enum
 
   Public Shared Title As String = "SAR T-Cards"

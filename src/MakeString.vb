@@ -1082,7 +1082,7 @@ Found:
             If OutOfRoom = False Then
                 NumberImportedIntoDatabase = NumberImportedIntoDatabase + 1
                 NumberExportedIntoTCards = NumberExportedIntoTCards + 1
-                flag = MakeNewPerson(name, firstname, agency, kindofresource, radiofrequencyreceive, radiofrequencytransmit, channelname, tone, mobilephonenumber, skillsEquipment, qualifications, comments, phonenumber, active, id, False)
+                flag = Resource.MakeNewPerson(name, firstname, agency, kindofresource, radiofrequencyreceive, radiofrequencytransmit, channelname, tone, mobilephonenumber, skillsEquipment, qualifications, comments, phonenumber, active, id, False)
 
                 If flag Then
                     ' The display shows index NumberOfResources - 1, so MakeNewPerson has to place
@@ -1194,7 +1194,7 @@ Found:
 
     Public Shared Function DateTimeToDateString(ByVal dt As DateTime) As String
 
-        Return dt.ToString(DateFormat)
+        Return dt.ToString(Globals.DateFormat)
 
     End Function
 
@@ -1270,7 +1270,7 @@ Found:
 
     Public Shared Function AddTitle() As String
 
-        Return "Created by " & Title & ", Version " & Version & " on " & Now.ToString(DateFormat) & vbCrLf & vbCrLf
+        Return "Created by " & Title & ", Version " & Globals.Version & " on " & Now.ToString(Globals.DateFormat) & vbCrLf & vbCrLf
 
     End Function
 

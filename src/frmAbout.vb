@@ -21,7 +21,7 @@ Public Class frmAbout
         Dim mychar As Char = Convert.ToChar(ascii)
         lblCopyright.Text = "Copyright " & mychar.ToString & " 2009, 2010, 2013, 2014" & vbCrLf & _
                                 "Sam Porter" & vbCrLf & vbCrLf & _
-                                "Version " & Version & vbCrLf & VersionDate
+                                "Version " & Globals.Version & vbCrLf & VersionDate
 
     End Sub
 

@@ -815,8 +815,8 @@ notflip:    Sb(index) = TmpChar
     End Sub
     Private Sub mnuHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuHelp.Click
 
-        Form.CreateControl()
-        Help.ShowHelp(Form, ApplicationFolder & HelpFileName, "commandstructure.htm")
+        Globals.Form.CreateControl()
+        Help.ShowHelp(Globals.Form, ApplicationFolder & HelpFileName, "commandstructure.htm")
     End Sub
 
     Protected Overrides Sub OnClosing(ByVal e As CancelEventArgs)

@@ -609,7 +609,7 @@ Public Class frmDatabaseView
         Dim strTone As String = lvw.Items(databasenumber).SubItems(13).Text
         Dim strcomment As String = lvw.Items(databasenumber).SubItems(14).Text
         Dim strID As String = lvw.Items(databasenumber).SubItems(15).Text
-        If MakeNewPerson(strName, strFirst, strAgency, strKind, strRF_Rx, strRF_Tx, strChannelName, strTone, strMobile, strSkillsEquipment, strQualifications, strcomment, strPhone, blnActive, strID, ShowMessage) Then
+        If Resource.MakeNewPerson(strName, strFirst, strAgency, strKind, strRF_Rx, strRF_Tx, strChannelName, strTone, strMobile, strSkillsEquipment, strQualifications, strcomment, strPhone, blnActive, strID, ShowMessage) Then
             ' On success the board shows the resource at NumberOfResources - 1.
             frmSARTCards.AppendToDisplay((NumberOfResources - 1))
             SearchInProgress = True

@@ -36,10 +36,10 @@ Public Class frmEditICS
 
     Private Sub btnHelpInitializeIncident_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
         Dim strWhatsThisHelpName As String  'help file
-        With Form
+        With Globals.Form
             .CreateControl()
             strWhatsThisHelpName = "editics.htm"
-            Help.ShowHelp(Form, ApplicationFolder & HelpFileName, strWhatsThisHelpName)
+            Help.ShowHelp(Globals.Form, ApplicationFolder & HelpFileName, strWhatsThisHelpName)
             lboICS.Select()
         End With
     End Sub

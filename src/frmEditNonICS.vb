@@ -52,8 +52,8 @@ Public Class frmEditNonICS
     '!</parameterList>
     Private Sub btnHelpInitializeIncident_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnHelp.Click
         ' Show the help page for this form.
-        Form.CreateControl()
-        Help.ShowHelp(Form, ApplicationFolder & HelpFileName, "editNonICS.htm") 'gets help file from global variable
+        Globals.Form.CreateControl()
+        Help.ShowHelp(Globals.Form, ApplicationFolder & HelpFileName, "editNonICS.htm") 'gets help file from global variable
         lboNonICS.Select()
     End Sub
 

@@ -27,21 +27,21 @@ Public Class frmEditSearcher
     Private Sub frmPersonnel_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim mydatetime As DateTime = System.DateTime.Now
         btnHelp.Enabled = HelpExists
-        DateCheckIn.CustomFormat = DateFormat
+        DateCheckIn.CustomFormat = Globals.DateFormat
         TimeCheckIn.CustomFormat = TimeFormat
-        DateAssigned.CustomFormat = DateFormat
+        DateAssigned.CustomFormat = Globals.DateFormat
         TimeAssigned.CustomFormat = TimeFormat
-        DateAvailable.CustomFormat = DateFormat
+        DateAvailable.CustomFormat = Globals.DateFormat
         TimeAvailable.CustomFormat = TimeFormat
-        DateOOS.CustomFormat = DateFormat
+        DateOOS.CustomFormat = Globals.DateFormat
         TimeOOS.CustomFormat = TimeFormat
-        DateCheckOut.CustomFormat = DateFormat
+        DateCheckOut.CustomFormat = Globals.DateFormat
         TimeCheckOut.CustomFormat = TimeFormat
-        DateLeftHome.CustomFormat = DateFormat
+        DateLeftHome.CustomFormat = Globals.DateFormat
         TimeLeftHome.CustomFormat = TimeFormat
-        DateReturnedHome.CustomFormat = DateFormat
+        DateReturnedHome.CustomFormat = Globals.DateFormat
         TimeReturnedHome.CustomFormat = TimeFormat
-        DateETA.CustomFormat = DateFormat
+        DateETA.CustomFormat = Globals.DateFormat
         TimeETA.CustomFormat = TimeFormat
         ' Left Home and ETA have no unset state here. When the record holds NoDate, the pickers
         ' show the load time, and Accept writes both back, so accepting stores that time.

@@ -54,19 +54,19 @@ Public Class frmEditTeam
         FillAgencyComboBox()
         ' The custom formats must be set before the stored dates are written into the pickers'
         ' Text. Accept joins the same Text values and parses them back with StringToDateTime.
-        DateCheckIn.CustomFormat = DateFormat
+        DateCheckIn.CustomFormat = Globals.DateFormat
         TimeCheckIn.CustomFormat = TimeFormat
 
-        DateAssigned.CustomFormat = DateFormat
+        DateAssigned.CustomFormat = Globals.DateFormat
         TimeAssigned.CustomFormat = TimeFormat
 
-        DateAvailable.CustomFormat = DateFormat
+        DateAvailable.CustomFormat = Globals.DateFormat
         TimeAvailable.CustomFormat = TimeFormat
 
-        DateOOS.CustomFormat = DateFormat
+        DateOOS.CustomFormat = Globals.DateFormat
         TimeOOS.CustomFormat = TimeFormat
 
-        DateCheckOut.CustomFormat = DateFormat
+        DateCheckOut.CustomFormat = Globals.DateFormat
         TimeCheckOut.CustomFormat = TimeFormat
 
         ' NoDate marks a status that was never reached. Its pickers stay disabled, and Accept only

@@ -58,7 +58,7 @@ Public Class frmNonCommandList
         With lvwCPOD
             Dim lvi As ListViewItem = .Items.Add(passNumber.ToString)
             lvi.SubItems.Add(POA)
-            lvi.BackColor = myperson.Item(passNumber).Color
+            lvi.BackColor = myperson(passNumber).Color
             ' The tooltip text is kept in Tag, and the MouseMove handler shows it for the row
             ' under the pointer.
             Dim tString As String = MakeString.ForTooltip(passNumber)
@@ -156,7 +156,7 @@ Public Class frmNonCommandList
             ' Rows with blank number text are skipped, not converted.
             If NumberText = "" Or NumberText.Length = 0 Then Continue For
             j = CInt(NumberText)
-            mArrayOfSubIds.Add(myperson.Item(j).ID)
+            mArrayOfSubIds.Add(myperson(j).ID)
         Next
         ' Vertically changes only on Accept, so Cancel keeps the default of True.
         mVertically = cboInsertVertically.Checked

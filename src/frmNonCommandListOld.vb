@@ -55,7 +55,7 @@ Public Class frmNonCommandListOld
         With lvwCPOD
             Dim lvi As ListViewItem = .Items.Add(passNumber.ToString)
             lvi.SubItems.Add(POA)
-            lvi.BackColor = myperson.Item(passNumber).Color
+            lvi.BackColor = myperson(passNumber).Color
         End With
     End Sub
 

@@ -523,8 +523,8 @@ Public Class frmNonCommandStructure
     End Sub
 
     Private Sub mnuHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuHelp.Click
-        Form.CreateControl()
-        Help.ShowHelp(Form, ApplicationFolder & HelpFileName, "NonCommandstructure.htm")
+        Globals.Form.CreateControl()
+        Help.ShowHelp(Globals.Form, ApplicationFolder & HelpFileName, "NonCommandstructure.htm")
     End Sub
 
     ''' <summary>
@@ -829,7 +829,7 @@ Public Class frmNonCommandStructure
     ''' corner. HasMorePages stays False, so only one page prints and anything larger is cut off.
     ''' </summary>
     Private Sub pd_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles pd.PrintPage
-        e.Graphics.DrawImage(formImage, 100, 100)
+        e.Graphics.DrawImage(PrintForm.formImage, 100, 100)
 
     End Sub
 
@@ -861,7 +861,7 @@ Public Class frmNonCommandStructure
             Application.DoEvents()
             PrintForm.GetFormImage(Me)
             Cursor.Current = Cursors.WaitCursor
-            formImage.Save(strName, System.Drawing.Imaging.ImageFormat.Jpeg)
+            PrintForm.formImage.Save(strName, System.Drawing.Imaging.ImageFormat.Jpeg)
             Cursor.Current = Cursors.Arrow
 
         End If

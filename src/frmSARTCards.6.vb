@@ -71,7 +71,7 @@ Partial Public Class frmSARTCards
                             Else
                                 ' Confirming the prompt stamps a checkout time here; the move's
                                 ' own time is added below.
-                                AddTime(resourceNumberToEdit, DateIndex.Checkout)
+                                AddTime(resourceNumberToEdit, Columns.CheckedOut)
                             End If
                         End If
                     End If
@@ -448,7 +448,7 @@ Partial Public Class frmSARTCards
         ' to 3 end in rows 1 to 4.
         For i = startAtRow To 0 Step -1
             ' Tag "-1" marks an empty slot, so a gap moves down along with the cards.
-            If CStr(labels(i, whichcolumn).Tag) = "-1" Then
+            If CStr(Globals.labels(i, whichcolumn).Tag) = "-1" Then
                 EmptyLabel(i + 1, whichcolumn)
             Else
                 resourceNumber = GetResourceNumberFromRow(i, whichcolumn)
@@ -578,26 +578,26 @@ Partial Public Class frmSARTCards
 
     Private Sub mnuSearchByLastName_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSearchByLastName.Click
         Dim form As frmSearch
-        form = New frmSearch(IncidentType.ByName)
+        form = New frmSearch(SearchByEnum.Name)
         form.Icon = Icon
         form.ShowDialog()
     End Sub
 
     Private Sub mnuSearchByAgency_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSearchByAgency.Click
-        Dim form As New frmSearchList(Column.Agency)
+        Dim form As New frmSearchList(SearchByEnum.Agency)
         form.Icon = Icon
         form.ShowDialog()
     End Sub
 
     Private Sub mnuSearchByKindOfResource_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSearchByKindOfResource.Click
-        Dim form As New frmSearchList(Column.KindOfResource)
+        Dim form As New frmSearchList(SearchByEnum.KindOfResource)
         form.Icon = Icon
         form.ShowDialog()
     End Sub
 
     Private Sub mnuSearchBySkillEquipment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSearchBySkillEquipment.Click
         Dim form As frmSearchList
-        form = New frmSearchList(Column.Skill)
+        form = New frmSearchList(SearchByEnum.SkillsAndEquipment)
         form.Icon = Icon
         form.ShowDialog()
     End Sub
@@ -738,7 +738,7 @@ Partial Public Class frmSARTCards
             row = myperson(i).Row
             column = myperson(i).Column
             If row >= 0 AndAlso column >= 0 Then
-                AddImages(i, labels(row, column))
+                AddImages(i, Globals.labels(row, column))
             End If
         Next
     End Sub
@@ -756,7 +756,7 @@ Partial Public Class frmSARTCards
             row = myperson(i).Row
             column = myperson(i).Column
             If row >= 0 AndAlso column >= 0 Then
-                RemoveImageFromLabel(labels(row, column))
+                RemoveImageFromLabel(Globals.labels(row, column))
             End If
         Next
     End Sub

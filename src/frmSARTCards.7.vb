@@ -432,7 +432,7 @@ Partial Public Class frmSARTCards
 
 	Private Sub PD_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PD.PrintPage
 
-		Dim img As Image = bmp
+		Dim img As System.Drawing.Image = bmp
 		' Centres the last captured bitmap held in bmp. Math.Max clamps to 0 when the image is
 		' larger than the page, so it is drawn from the corner. A page 1100 wide with an image
 		' 900 wide gives x = 100.
@@ -545,7 +545,7 @@ Partial Public Class frmSARTCards
 #Region "Check for Updates on the Internet"
 
 	Private Sub CheckForUpdates(ByVal blnStartup As Boolean)
-		If IsNumber(Version) = False Then
+		If TestInput.IsNumber(Globals.Version) = False Then
 			'special version
 			If blnStartup = False Then
 				MsgBox("This is a special version. Cannot check for update.", MsgBoxStyle.Information, Title)
@@ -560,7 +560,7 @@ Partial Public Class frmSARTCards
 			Exit Sub
 		End If
 
-		If IsNumber(strVersion) = False Then
+		If TestInput.IsNumber(strVersion) = False Then
 			If blnStartup = False Then
 				MsgBox("Unable to connect to the web to check for update.", MsgBoxStyle.Information, Title)
 			End If
@@ -570,8 +570,8 @@ Partial Public Class frmSARTCards
 		' Versions are compared as numbers, not text. "2.10" becomes 2.1, which counts as
 		' older than "2.9".
 		Dim webVersion As Double = CDbl(strVersion)
-		Dim myVersion As Double = CDbl(Version)
-		Dim str As String = "Your version of SAR T-Cards: " & Version & "."
+		Dim myVersion As Double = CDbl(Globals.Version)
+		Dim str As String = "Your version of SAR T-Cards: " & Globals.Version & "."
 		str = str & vbCr
 		str = str & "Latest version of SAR T-Cards: " & strVersion & "."
 		str = str & vbCr

@@ -195,7 +195,7 @@ Partial Public Class frmSARTCards
     End Sub
 
     Private Sub mnuSendEmailToSARTCardsAuthor_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSendEmailToSARTCardsAuthor.Click
-        Email.Open("author@mail.example", "SAR T-Cards - Version " & Version, "")
+        Email.Open("author@mail.example", "SAR T-Cards - Version " & Globals.Version, "")
     End Sub
 
 #End Region

@@ -180,7 +180,7 @@ Public Class frmSearchResults
             New System.Windows.Forms.SaveFileDialog
 
         If lvw.Items.Count = 0 Then
-            MsgBox("Nothing to save", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, Globals.Title)
+            MsgBox("Nothing to save", MsgBoxStyle.OkOnly Or MsgBoxStyle.Exclamation, Globals.Title)
             Return
         End If
 
@@ -197,9 +197,9 @@ Public Class frmSearchResults
         ff.TextSave = s
         If ff.FileSaveText Then
             stmp = ff.FileNameAndPath
-            MsgBox(stmp & " created", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, Globals.Title)
+            MsgBox(stmp & " created", MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, Globals.Title)
         Else
-            MsgBox("Unable to save file" & stmp, MsgBoxStyle.OkOnly + MsgBoxStyle.Information, Globals.Title)
+            MsgBox("Unable to save file" & stmp, MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, Globals.Title)
         End If
     End Sub
     ''' <summary>

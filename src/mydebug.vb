@@ -27,7 +27,7 @@ Private Declare Function GetLastError Lib "kernel32" _
 ''' With this index GetSystemMetrics tells Windows Server 2003 R2 apart from plain Server 2003; the
 ''' checks below treat a result of 1 as R2.
 ''' </summary>
-Private Const SM_SERVERR2 = 89
+Private Const SM_SERVERR2 As Integer = 89
     <runtime.interopservices.dllimport("user32")> _
     Private Shared Function GetSystemMetrics(ByVal nIndex As Int32) As Int32
     End Function
