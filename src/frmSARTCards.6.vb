@@ -482,6 +482,29 @@ Partial Public Class frmSARTCards
         End If
     End Sub
 
+    ''' <summary>
+    ''' The cards as they stood before the last sort; Restore puts them back.
+    ''' </summary>
+    Private mSortedFrom() As Person
+
+    ''' <summary>
+    ''' Keeps the cards before a sort of the column, which reorders the whole myperson array.
+    ''' </summary>
+    Private Sub Copy(ByVal whichcolumn As Integer)
+        mSortedFrom = CType(myperson.Clone, Person())
+    End Sub
+
+    ''' <summary>
+    ''' Undoes the sort: the cards and the column's slots return to where they were at Copy.
+    ''' </summary>
+    Private Sub Restore(ByVal whichcolumn As Integer)
+        myperson = mSortedFrom
+        EmptyColumn(whichcolumn)
+        For i As Integer = 0 To NumberOfResources - 1
+            If myperson(i).Column = whichcolumn Then CopyPersonToLabel(i, myperson(i).Row, whichcolumn)
+        Next
+    End Sub
+
     Private Sub mnuSortByAgency_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSortByAgency.Click
         'Sorted page 1=0, page 2=1 etc
         Dim whichcolumnOZ As Integer
