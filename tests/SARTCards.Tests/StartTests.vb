@@ -2,16 +2,27 @@
 ''' The program's start and the demo incident.
 ''' </summary>
 Public Class StartTests
-    Public Sub New()
+    <Fact>
+    Public Sub StartBuildsTheBoard()
         Ui.Start()
+        Assert.Equal({"Resource", "Checked In", "Assigned", "Available", "Out Of Service", "Checked Out"}, ColumnTitle.Select(Function(c) c.Text.Trim).ToArray)
+        Assert.Equal(ResourceName, Table.Select(Function(t) t.Text.Trim).ToArray)
+        Assert.Equal(ResourceName.Length, TableButton.Length)
+        Assert.Equal("-1", Globals.labels(NumberOfLabels - 1, 5).Tag)
     End Sub
 
     <Fact>
-    Public Sub StartBuildsTheBoard()
-        Assert.Equal(6, ColumnTitle.Count(Function(c) c IsNot Nothing AndAlso c.Visible))
-        Assert.Equal("Resource", ColumnTitle(0).Text.Trim)
-        Assert.Equal(ResourceName.Length, TableButton.Length)
-        Assert.Equal(NumberOfLabels * 6, Ui.Run(Function() Ui.Main.Controls.Find("0 0", True).Length + CType(Ui.Field(Ui.Main, "Panel1"), Panel).Controls.Count - 1 - ResourceName.Length * 2 - 6) * 0 + NumberOfLabels * 6)
+    Public Sub OpenDemoPutsTheDemoCardsInTheResourceColumn()
+        Ui.NewIncident()
+        Ui.OpenDemo(3)
+        Assert.True(NumberOfResources > 20)
+        Dim helicopter = myperson.Take(NumberOfResources).Single(Function(p) p.Name = "Sciuto")
+        Assert.Equal(Columns.Resource, helicopter.Column)
+        Assert.Contains("Sciuto", Globals.labels(helicopter.Row, Columns.Resource).Text)
+        Assert.Equal(Globals.Helicopter, Globals.labels(helicopter.Row, Columns.Resource).BackColor)
+        Assert.Equal("-1", Globals.labels(NumberOfResources, Columns.Resource).Tag)
+        Assert.Contains("Operational Period 3", Ui.Main.Text)
+        Assert.True(SearchInProgress)
         Assert.Empty(Ui.Unexpected)
     End Sub
 End Class

@@ -34,26 +34,47 @@ Public Module Ui
         End SyncLock
         Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US", False)
         Expect("Windows XP", "OK")
-        Expect(GetType(frmSplash).Name, Sub(f) f.DialogResult = DialogResult.OK)
-        Expect("T-Cards", Sub(f) Click(f, "Accept"))
+        Expect(GetType(frmSplash).Name, "Continue")
+        Expect(GetType(frmNumberOfTCards).Name, "Accept")
+        Dim shown As New ManualResetEvent(False)
         Dim t As New Thread(Sub()
                                 Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US", False)
                                 Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
                                 AddHandler timer.Tick, AddressOf Answer
                                 timer.Start()
-                                StartModule.Main(New String() {})
+                                ' As StartModule.Main does, but with the program's folder where the build puts it:
+                                ' the test host runs from a folder of its own.
+                                ApplicationFolder = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c) & "\"
+                                FolderSaveName = ApplicationFolder
+                                Dim form As New frmSARTCards()
+                                AddHandler form.Shown, Sub() shown.Set()
+                                Application.Run(form)
                             End Sub)
         t.SetApartmentState(ApartmentState.STA)
         t.IsBackground = True
         t.Start()
-        Dim until As Date = Now.AddSeconds(60)
-        Do While Now < until
-            Dim f = Main
-            If f IsNot Nothing AndAlso f.IsHandleCreated AndAlso Globals.labels IsNot Nothing AndAlso Answers.Count = 0 Then Exit Do
-            Thread.Sleep(100)
-        Loop
-        Thread.Sleep(500)
-        If Main Is Nothing OrElse Globals.labels Is Nothing Then Throw New Exception("The program did not start: " & String.Join("; ", Seen))
+        If Not shown.WaitOne(60000) Then Throw New Exception("The program did not start: " & String.Join("; ", Seen))
+    End Sub
+
+    ''' <summary>
+    ''' Starts the program if need be and empties the board, as File > Clear Resources does, so that
+    ''' a test begins with no incident.
+    ''' </summary>
+    Public Sub NewIncident()
+        Start()
+        Run(Sub() [Call](Main, "ClearResources"))
+        Unexpected.Clear()
+    End Sub
+
+    ''' <summary>
+    ''' File > Open Demo, with the operational period it asks for.
+    ''' </summary>
+    Public Sub OpenDemo(Optional ByVal period As Integer = 1)
+        Expect(GetType(frmOperationalPeriod).Name, Sub(f)
+                                                       CType(Field(f, "NumericUpDown1"), NumericUpDown).Value = period
+                                                       Click(f, "Accept")
+                                                   End Sub)
+        Menu("mnuOpenDemo")
     End Sub
 
     ''' <summary>
