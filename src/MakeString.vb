@@ -348,7 +348,7 @@ Public Class MakeString
         End If
 
         filepath = RemoveExtension(filepath, LogStatusFileExtension) & "." & OPFileExtension
-        If WriteFile(filepath, frmSARTCards.Text) Then
+        If WriteFile(filepath, Globals.frmSARTCards.Text) Then
         Else
             MsgBox("Unable to save " & filepath, MsgBoxStyle.Information, Title)
         End If
@@ -385,7 +385,7 @@ Public Class MakeString
         End If
 
         filepath = RemoveExtension(filepath, LogStatusFileExtension) & "." & OPFileExtension
-        If WriteFile(filepath, frmSARTCards.Text) Then
+        If WriteFile(filepath, Globals.frmSARTCards.Text) Then
         Else
             MsgBox("Unable to save " & filepath, MsgBoxStyle.Information, Title)
         End If
@@ -412,7 +412,7 @@ Public Class MakeString
         End If
 
         filename = RemoveExtension(filename, LogStatusFileExtension) & "." & OPFileExtension
-        If WriteFile(filename, frmSARTCards.Text) Then
+        If WriteFile(filename, Globals.frmSARTCards.Text) Then
         Else
             Return False
         End If
