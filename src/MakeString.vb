@@ -289,7 +289,7 @@ Public Class MakeString
 
         NumberOfOperations = NumberOfOperations + 1
 
-        If NumberOfOperations >= MaximumNumberOfOperations Then
+        If NumberOfOperations = MaximumNumberOfOperations Then
             Dim message As String
             Dim ans As MsgBoxResult
 
