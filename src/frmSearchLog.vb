@@ -46,10 +46,10 @@ Public Class frmSearchLog
         Line = 0
         ' For log "ab ab" and search "ab", Finish is 3. The matches at 0 and 3 are marked, then
         ' Line becomes 4 and the loop stops.
-        Do While Line < Finish
-            ' Find selects the match, so the font and colour below apply to it. Without MatchCase
-            ' the search ignores case, as the index lookups do.
-            rtxtLog.Find(txtSearch.Text, Line, Start, RichTextBoxFinds.None)
+        Do While Line <= Finish
+            ' The match Find returns is selected, so the font and colour below apply to it. Without
+            ' MatchCase the search ignores case, as the index lookups do.
+            rtxtLog.Select(rtxtLog.Find(txtSearch.Text, Line, Start, RichTextBoxFinds.None), txtSearch.Text.Length)
             Fnt = New Font(rtxtLog.Font, FontStyle.Bold)
             rtxtLog.SelectionFont = Fnt
             rtxtLog.SelectionColor = Color.Red
