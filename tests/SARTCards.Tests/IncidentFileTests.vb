@@ -28,14 +28,6 @@ Public Class IncidentFileTests
                                 End Sub)
     End Sub
 
-    ''' <summary>
-    ''' Runs the answer to a dialog after the answer returns, so that the message boxes it opens are
-    ''' answered in turn.
-    ''' </summary>
-    Private Shared Sub Later(ByVal f As Form, ByVal answer As Action)
-        f.BeginInvoke(answer)
-    End Sub
-
     Private Sub ExpectPeriod(ByVal period As Integer)
         Ui.Expect(GetType(frmOperationalPeriod).Name, Sub(f)
                                                           CType(Ui.Field(f, "NumericUpDown1"), NumericUpDown).Value = period
@@ -186,12 +178,12 @@ Public Class IncidentFileTests
         Ui.Menu("mnuAddCommentToLog")
         Assert.Equal(count, strLog.Count)
 
-        Ui.Expect(GetType(frmAddCommentToLog).Name, Sub(f) Later(f, Sub()
+        Ui.Expect(GetType(frmAddCommentToLog).Name, Sub(f)
             For Each comment In {"Team|2", "Team~2", "Team 2 left base"}
                 CType(Ui.Field(f, "txtComment"), TextBox).Text = comment
                 Ui.Click(f, "Accept")
             Next
-        End Sub))
+        End Sub)
         Ui.Expect("Invalid character |", "OK")
         Ui.Expect("remove the character ~", "OK")
         Ui.Menu("mnuAddCommentToLog")
@@ -206,13 +198,13 @@ Public Class IncidentFileTests
         Ui.OpenDemo()
         Dim first = CStr(strLog(0))
         Dim red, cleared As Color
-        Ui.Expect(GetType(frmLog).Name, Sub(f) Later(f, Sub()
+        Ui.Expect(GetType(frmLog).Name, Sub(f)
             Dim box = CType(Ui.Field(f, "rtxtLog"), RichTextBox)
-            Ui.Expect(GetType(frmSearchLog).Name, Sub(s) Later(s, Sub()
+            Ui.Expect(GetType(frmSearchLog).Name, Sub(s)
                 CType(Ui.Field(s, "txtSearch"), TextBox).Text = first
                 Ui.Click(s, "Accept")
                 Ui.Click(s, "Cancel")
-            End Sub))
+            End Sub)
             CType(Ui.Field(f, "mnuHighlightFind"), MenuItem).PerformClick()
             box.Select(0, 1)
             red = box.SelectionColor
@@ -223,7 +215,7 @@ Public Class IncidentFileTests
             Ui.Expect("incident.log saved", "OK")
             CType(Ui.Field(f, "mnuSave"), MenuItem).PerformClick()
             f.Close()
-        End Sub))
+        End Sub)
         Ui.Menu("mnuViewLog")
         Assert.Equal(Color.Red, red)
         Assert.NotEqual(Color.Red, cleared)

@@ -203,12 +203,16 @@ Public Module Ui
                 Unexpected.Add(text)
                 action = Sub(x) x.Close()
             End If
-            Try
-                action(f)
-            Catch ex As Exception
-                Unexpected.Add(text & " (" & ex.Message & ")")
-                f.Close()
-            End Try
+            ' Run after this tick, so that the dialogs the answer opens are answered in turn.
+            Dim answer = action
+            f.BeginInvoke(New MethodInvoker(Sub()
+                                                Try
+                                                    answer(f)
+                                                Catch ex As Exception
+                                                    Unexpected.Add(text & " (" & ex.Message & ")")
+                                                    f.Close()
+                                                End Try
+                                            End Sub))
         Next
     End Sub
 End Module
