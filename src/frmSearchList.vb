@@ -51,6 +51,7 @@ Public Class frmSearchList
             Case CInt(Globals.SearchByEnum.SkillAndQualifications)
                 mBothQualificationsAndSkills = True
                 Me.Text = Me.Text + "Qualifications And Skills/Equipment"
+                WhereToSearch = "Qualifications And Skills/Equipment"
         End Select
     End Sub
 
