@@ -27,6 +27,7 @@ Partial Public Class frmSARTCards
 
         frmFindInTcards.Icon = Me.Icon
         frmFindInTcards.ShowDialog()
+        If frmFindInTcards.StringToMatch = "" Then Exit Sub
         ShowAnyMatches(frmFindInTcards.StringToMatch)
 
     End Sub
