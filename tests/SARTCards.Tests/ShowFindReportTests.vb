@@ -61,13 +61,16 @@ Public Class ShowFindReportTests
     End Sub
 
     <Fact>
-    Public Sub FindInAnyFieldListsMatchesOrSaysNone()
+    Public Sub FindInAnyFieldListsMatchesSaysNoneOrIsCancelled()
         Board()
         Pick("frmFindInTCards", "DIVER")
         Open("mnuFindInAnyField", "frmSearchResults", Sub(f) Assert.Equal("Brennan, Temperance;Bunker, Edith;Power, Will", String.Join(";", Rows(f))))
         Pick("frmFindInTCards", "zebra")
         Ui.Expect("zebra not found", "OK")
         Ui.Menu("mnuFindInAnyField")
+        Ui.Expect("frmFindInTCards", "Cancel")
+        Ui.Menu("mnuFindInAnyField")
+        Assert.Empty(Ui.Unexpected)
     End Sub
 
     <Fact>
