@@ -220,6 +220,9 @@ Partial Public Class frmSARTCards
 			mnuBar1.Visible = False
 		Else
 			If SearchInProgress = True Then
+				mnuRemoveEntriesInResourceColumn.Visible = True
+				mnuRemoveEntriesInResourceColumn.Enabled = True
+				mnuBar1.Visible = True
 			Else
 				mnuRemoveEntriesInResourceColumn.Visible = False
 				mnuBar1.Visible = False
@@ -233,9 +236,11 @@ Partial Public Class frmSARTCards
 			mnuBar.Visible = False
 		Else
 			If SearchInProgress = True Then
-				mnuIsolateCommand.Visible = False
-				mnuFieldResources.Visible = False
-				mnuBar.Visible = False
+				mnuIsolateCommand.Visible = True
+				mnuIsolateCommand.Enabled = True
+				mnuFieldResources.Visible = True
+				mnuFieldResources.Enabled = True
+				mnuBar.Visible = True
 			Else
 				mnuIsolateCommand.Visible = False
 				mnuFieldResources.Visible = False
