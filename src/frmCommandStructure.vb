@@ -45,9 +45,9 @@ Public Class frmCommandStructure
 #Region "Form-wide Procedures"
 #Region "Form Load Procedure"
     Private Sub frmCommandStructure_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' mLabel is Shared and outlives earlier forms. Clearing its name stops rename from acting
-        ' on a label left over from another instance.
-        mLabel.Name = ""
+        ' mLabel is Shared and outlives earlier forms. A fresh label with no name stops rename from
+        ' acting on a label left over from another instance, and leaves that grid label its name.
+        mLabel = New Label
 
         mnuHelp.Enabled = HelpExists
 
