@@ -40,6 +40,22 @@ Public Class MakeString
 
     Public Shared Sub AddNonCommandToLog(ByVal strin As String, ByVal AddDateAndTime As Boolean)
         Dim d As Date = Date.Now
+        Dim strDate As String
+
+        ' Same rules as AddCommandToLog, with the assigned resources prefix.
+        If strin.Substring(strin.Length - 1) = "." Then
+        Else
+            strin = strin & "."
+        End If
+
+        If AddDateAndTime Then
+            strDate = strDate & d.ToString(DateTimeFormat) & " hrs" & "   Assigned Resources T-Cards Structure: " & strin
+        Else
+            strDate = strDate & strin
+        End If
+
+        strLog.Add(strDate)
+        Reminder()
 
     End Sub
 
@@ -412,7 +428,7 @@ Public Class MakeString
         End If
 
         filename = RemoveExtension(filename, LogStatusFileExtension) & "." & OPFileExtension
-        If WriteFile(filename, frmSARTCards.Text) Then
+        If WriteFile(filename, Globals.frmSARTCards.Text) Then
         Else
             Return False
         End If

@@ -1389,7 +1389,7 @@ Public Class frmNonCommandStructure
         InsertFieldResourcesH(ResourceName(0))
     End Sub
 
-    Private Sub mnuAircraftV_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub mnuAircraftV_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem29.Click
         InsertFieldResourcesV(ResourceName(0))
     End Sub
 
