@@ -688,6 +688,8 @@ Public Class FileOperations
                 ' Now create the new ICS file.
                 str = New FileStream(OldICSFileName, FileMode.Create)
                 swFile = New StreamWriter(str)
+                ' The readers split on CRLF, whatever the machine's own newline.
+                swFile.NewLine = vbCrLf
 
                 ' When stringsToAdd gets no arguments, it is an empty array and UBound is -1. The
                 ' new file is then created empty.
@@ -745,6 +747,8 @@ Public Class FileOperations
                 ' Now create the new file.
                 str = New FileStream(OldNonICSFilename, FileMode.Create)
                 swFile = New StreamWriter(str)
+                ' The readers split on CRLF, whatever the machine's own newline.
+                swFile.NewLine = vbCrLf
                 For ind = 0 To UBound(stringsToAdd)
                     swFile.WriteLine(stringsToAdd(ind))
                 Next
