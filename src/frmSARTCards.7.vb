@@ -308,8 +308,9 @@ Partial Public Class frmSARTCards
 			Exit Sub
 		End If
 
-		' Adds the bits of every column except the Resource column (0) to AllBits. AllBits is
-		' never cleared here, so it only gains bits.
+		' AllBits gets the bits of every column except the Resource column (0); a partial status
+		' saved earlier may have left other bits in it.
+		AllBits = 0
 		For i = 1 To NumberOfColumns - 1
 			AllBits = AllBits Or Bits(i)
 		Next i
