@@ -893,23 +893,13 @@ Public Class FileOperations
     ''' Returns -1 when the file does not exist, and 0 in every other case.
     ''' </summary>
     Public Shared Function Recycle(ByRef sPath As String) As Integer        ' put in recycle bin
-        Dim shellop As SHFILEOPSTRUCT
         If Not System.IO.File.Exists(sPath) Then
             MsgBox("Could not find " & sPath & "." & vbCrLf & "Please verify the path.")
             Return -1
         End If
-        shellop.wFunc = FO_DELETE
-        ' SHFileOperation needs pFrom to end with two null characters. The marshaller adds one and
-        ' this Chr(0) adds the other.
-        shellop.pFrom = sPath & Chr(0)
-        shellop.pTo = Chr(0)
-        ' FOF_ALLOWUNDO sends the file to the Recycle Bin instead of deleting it outright, and
-        ' FOF_NOCONFIRMATION suppresses the shell prompt. The bits are distinct, so + gives the
-        ' same result as Or (&H50).
-        shellop.fFlags = FOF_ALLOWUNDO + FOF_NOCONFIRMATION
-        shellop.lpszProgressTitle = "Sending " & sPath & " to the Recycle Bin"
         Try
-            SHFileOperation(shellop)
+            ' shell32 is not to be had everywhere (Mono): the Framework's own call recycles the file.
+            FileIO.FileSystem.DeleteFile(sPath, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

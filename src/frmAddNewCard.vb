@@ -404,7 +404,6 @@ Public Class frmAddNewCard
 
     Private Sub btnReopen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReopen.Click
         Reopen = True
-        FillResourceComboBox()
         Accept()
     End Sub
 
