@@ -473,7 +473,8 @@ Public Class frmDatabaseView
         rcRegex = New System.Text.RegularExpressions.Regex(pattern)
         Dim lvi As ListViewItem
         Dim temp As String
-        For Each lvi In lvwDatabase.Items
+        ' A copy of the rows is walked, because rows are removed on the way.
+        For Each lvi In New ArrayList(lvwDatabase.Items)
             temp = CType(lvi.SubItems(column).Text, String)
             ' The cell text is lowercased before matching but the pattern is not, so a pattern
             ' containing capitals matches no row.
@@ -504,7 +505,7 @@ Public Class frmDatabaseView
         rcRegex = New System.Text.RegularExpressions.Regex(pattern)
         Dim lvi As ListViewItem
         Dim temp As String
-        For Each lvi In lvwDatabase.Items
+        For Each lvi In New ArrayList(lvwDatabase.Items)
             'check match in any field
             'if match then say so
             temp = MakeResourceStringForPerson(lvi, False).ToLower
@@ -532,7 +533,7 @@ Public Class frmDatabaseView
         Dim lvi As ListViewItem
         Dim strActive As String = "False"
         If Active Then strActive = "True"
-        For Each lvi In lvwDatabase.Items
+        For Each lvi In New ArrayList(lvwDatabase.Items)
 
             ' Column 7 holds Boolean.ToString text, so rows are kept only when it is exactly
             ' "True" or "False" as requested.
@@ -617,7 +618,7 @@ Public Class frmDatabaseView
     End Sub
     ''' <summary>
     ''' Writes the resource file field order: Name, First Name, Agency, Kind, Rx, Tx, Channel Name,
-    ''' Tone, Mobile, Skills/Equipment, Qualifications, Landline, Comments, Active, ID. Every field,
+    ''' Tone, Mobile, Skills/Equipment, Qualifications, Comments, Landline, Active, ID. Every field,
     ''' the last one included, is followed by FileSeperator. Both branches of ForFile write the same
     ''' text.
     ''' </summary>
@@ -635,8 +636,8 @@ Public Class frmDatabaseView
         strResourceText = strResourceText & li.SubItems(9).Text & FileSeperator
         strResourceText = strResourceText & li.SubItems(5).Text & FileSeperator
         strResourceText = strResourceText & li.SubItems(6).Text & FileSeperator
-        strResourceText = strResourceText & li.SubItems(8).Text & FileSeperator
         strResourceText = strResourceText & li.SubItems(14).Text & FileSeperator
+        strResourceText = strResourceText & li.SubItems(8).Text & FileSeperator
         If ForFile Then
             strResourceText = strResourceText & li.SubItems(7).Text & FileSeperator
         Else
@@ -874,7 +875,7 @@ Public Class frmDatabaseView
     End Sub
 
     ''' <summary>
-    ''' Same order as MakeResourceStringForPerson except that Comments comes before Landline here.
+    ''' Same order as MakeResourceStringForPerson.
     ''' The header written in ExportDatabaseToCSVFile follows this order.
     ''' </summary>
     Private Function MakeResourceStringForCSVPerson(ByVal li As ListViewItem) As String

@@ -166,4 +166,176 @@ Public Class ResourceFileTests
         Assert.Equal(1, count)
         Assert.Empty(Ui.Unexpected)
     End Sub
+
+    <Fact>
+    Public Sub FiltersKeepTheMatchingRowsAndShowAllBringsBackTheRest()
+        Dim file = Stc("filter", Line("Baker", rest:="|||||Rope|EMT|||True|"), Line("Moss", "Placer", "Dozer", "|||||Saw|Medic|||False|"), Line("Zed", kind:="Helicopter", rest:="|||||Rope, Saw||||True|"))
+        Dim found As New List(Of String)
+        OpenView(file, Sub(v)
+                           For Each query In {"mnuFindInAnyField|placer", "mnuFindInName|zed", "mnuFindInAgency|Placer", "mnuFindInKindOfResource|Helicopter", "mnuFindInQualifications|EMT", "mnuFindInSkillsEquipment|Saw", "mnuFindActive|", "mnuFindInactive|"}
+                               Dim asked = query.Split("|"c)
+                               Pick(v, "mnuShowAllResources")
+                               If asked(1) <> "" Then Ui.Expect("frmFindInDatabase", Later(Sub(f)
+                                                                                               Dim box = Ui.Find(Of Control)(f, Function(c) TypeOf c Is TextBox OrElse TypeOf c Is ComboBox)
+                                                                                               If TypeOf box Is ComboBox Then CType(box, ComboBox).SelectedItem = asked(1) Else box.Text = asked(1)
+                                                                                               Ui.Click(f, "Accept")
+                                                                                           End Sub))
+                               Pick(v, asked(0))
+                               found.Add(String.Join(",", Names(v)))
+                           Next
+                           Pick(v, "mnuShowAllResources")
+                           found.Add(String.Join(",", Names(v)))
+                       End Sub)
+        Assert.Equal({"Moss", "Zed", "Moss", "Zed", "Baker", "Moss,Zed", "Baker,Zed", "Moss", "Baker,Moss,Zed"}, found)
+        Assert.Empty(Ui.Unexpected)
+    End Sub
+
+    <Fact>
+    Public Sub ExportCheckedToTCardsPutsTheCheckedOnTheBoardThenAsksTheOperationalPeriod()
+        Dim file = Stc("cards", Line("Baker"), Line("Zed"))
+        Dim checkedNone, checkedAll As Integer
+        OpenView(file, Sub(v)
+                           Pick(v, "mnuSelectCheckAll")
+                           Pick(v, "mnuSelectCheckSome")
+                           checkedNone = Rows(v).CheckedItems.Count
+                           Pick(v, "mnuSelectCheckAll")
+                           checkedAll = Rows(v).CheckedItems.Count
+                           Rows(v).Items(1).Checked = False
+                           Ui.Expect("1 resources exported", "OK")
+                           Ui.Expect(GetType(frmOperationalPeriod).Name, "Accept")
+                           Pick(v, "mnuExportCheckedToTCards")
+                       End Sub)
+        Assert.Equal({0, 2}, {checkedNone, checkedAll})
+        Assert.Equal({"Baker"}, myperson.Take(NumberOfResources).Select(Function(p) p.Name).ToArray)
+        Assert.Contains("Baker", Globals.labels(0, Columns.Resource).Text)
+        Assert.True(SearchInProgress)
+        Assert.Empty(Ui.Unexpected)
+    End Sub
+
+    <Fact>
+    Public Sub ExportAllToAResourceFileReadsBackTheSameAndToACsvFile()
+        Dim person = Line("Baker", rest:="1|2|Ch|T|555|Rope|EMT|Night|444|True|7")
+        Dim file = Stc("export", person)
+        Dim saved = Path.Combine(Folder, "out.stc"), csv = Path.Combine(Folder, "out.csv")
+        OpenView(file, Sub(v)
+                           ExpectFile(saved)
+                           Ui.Expect("created", "OK")
+                           Pick(v, "mnuExportAllToFile")
+                           ExpectFile(csv)
+                           Ui.Expect("created", "OK")
+                           Pick(v, "mnuExportToCSVFile")
+                       End Sub)
+        Assert.Equal({person}, IO.File.ReadAllLines(saved))
+        Assert.Equal("""Baker"",""Ann"",""Tahoe"",""K9"",""1"",""2"",""Ch"",""T"",""555"",""Rope"",""EMT"",""Night"",""444"",""True"",""7"",", IO.File.ReadAllLines(csv)(1))
+        Assert.Empty(Ui.Unexpected)
+    End Sub
+
+    <Fact>
+    Public Sub ImportAddsTheNewResourcesOfAnotherFileThenSavesThem()
+        Dim file = Stc("base", Line("Baker"))
+        Dim other = Stc("other", Line("Baker"), Line("Moss"))
+        Dim saved = Path.Combine(Folder, "merged.stc")
+        OpenView(file, Sub(v)
+                           ExpectFile(other)
+                           Ui.Expect("1 resources imported." & vbCrLf & "1 duplicates not imported.", "OK")
+                           ExpectFile(saved)
+                           Ui.Expect("created", "OK")
+                           Pick(v, "mnuImport")
+                       End Sub)
+        Assert.Equal({Line("Baker"), Line("Moss")}, IO.File.ReadAllLines(saved))
+        Assert.Equal(saved, ResourceFileName)
+        Assert.Empty(Ui.Unexpected)
+    End Sub
+
+    <Fact>
+    Public Sub PrintToTxtFileAndToCsvFileWriteTheList()
+        Dim file = Stc("print", Line("Baker", rest:="||||5551234567|||Night||True|"))
+        Dim txt = Path.Combine(Folder, "list.txt"), csv = Path.Combine(Folder, "list.csv")
+        OpenView(file, Sub(v)
+                           ExpectFile(txt)
+                           Ui.Expect("created", "OK")
+                           Pick(v, "mnuPrintToFile")
+                           ExpectFile(csv)
+                           Ui.Expect("created", "OK")
+                           Pick(v, "mnuToCSVFile")
+                       End Sub)
+        Dim text = IO.File.ReadAllText(txt)
+        Assert.Contains("Resource Filename: " & file, text)
+        Assert.Contains("Name: Baker" & vbCrLf & "First Name: Ann" & vbCrLf & "Agency: Tahoe" & vbCrLf & "Active: True", text)
+        Assert.Contains("Mobile/Cell: 5551234567" & vbCrLf, text)
+        Assert.Equal({"Name,First Name,Agency,Active,Kind Of Resource,Skills/Equipment,Qualifications/Certification,Mobile/Cell,Landline,RF Receive,RF Transmit,RF Channel Name,Tone,Comments,ID",
+                      """Baker"",""Ann"",""Tahoe"",""True"",""K9"","""","""",""555 123 4567"","""","""","""","""","""",""Night"","""""}, IO.File.ReadAllLines(csv))
+        Assert.Empty(Ui.Unexpected)
+    End Sub
+
+    <Fact>
+    Public Sub PreviouslyUsedPickersFillTheNewCard()
+        Dim file = Stc("pick", Line("Baker", rest:="1|2|Ch|T||Rope|EMT|||True|"))
+        Dim filled() As String = Nothing
+        ' The qualifications list asks for more qualifications while it loads: the answer to the
+        ' list takes that question first, then ticks the list once it is shown.
+        Dim tick As Action(Of Form) = Nothing
+        tick = Sub(u)
+                   Dim more = Application.OpenForms.OfType(Of frmSelectQualifications).FirstOrDefault(Function(q) q.Visible)
+                   If more IsNot Nothing Then
+                       AddHandler u.Shown, Sub() u.BeginInvoke(New MethodInvoker(Sub() tick(u)))
+                       CType(Ui.Field(more, "cboMedics"), CheckBox).Checked = True
+                       Ui.Click(more, "Accept")
+                       Return
+                   End If
+                   For Each i As ListViewItem In CType(Ui.Field(u, "lvwAlreadyUsed"), ListView).Items
+                       i.Checked = {"Rope", "EMT", "Nurse"}.Contains(i.Text)
+                   Next
+                   Ui.Click(u, "Accept")
+               End Sub
+        OpenView(file, Sub(v)
+                           Ui.Expect(GetType(frmAddNewCard).Name, Later(Sub(f)
+                                                                             Ui.Expect(GetType(frmUsedRF).Name, Later(Sub(r)
+                                                                                                                          CType(Ui.Field(r, "lvwAlreadyUsed"), ListView).Items(0).Selected = True
+                                                                                                                          Ui.Click(r, "Accept")
+                                                                                                                      End Sub))
+                                                                             Ui.Expect(GetType(frmUsedSkillsAndQuals).Name, Later(tick))
+                                                                             Ui.Expect(GetType(frmUsedSkillsAndQuals).Name, Later(tick))
+                                                                             Ui.Expect(GetType(frmSelectQualifications).Name, Sub(q) Return)
+                                                                             For Each picker In {"btnRF", "btnSkills", "btnQualifications"}
+                                                                                 CType(Ui.Field(f, picker), Button).PerformClick()
+                                                                             Next
+                                                                             filled = {"txtChannelName", "txtRadioFrequencyReceive", "txtRadioFrequencyTransmit", "txtTone", "txtSkillsEquipment", "txtQualifications"}.Select(Function(n) CType(Ui.Field(f, n), Control).Text).ToArray
+                                                                             Ui.Expect("Are you sure", "Yes")
+                                                                             Ui.Click(f, "Cancel")
+                                                                         End Sub))
+                           Ui.Click(v, "Add New Resource")
+                       End Sub)
+        Assert.Equal({"Ch", "1", "2", "T", "Rope", "EMT, Nurse"}, filled)
+        Assert.Empty(Ui.Unexpected)
+    End Sub
+
+    <Fact>
+    Public Sub ConvertTabDelimitedFileMakesAResourceFileAndLoadsItOnTheBoard()
+        Dim txt = Path.Combine(Folder, "tab.txt"), saved = Path.Combine(Folder, "tab.stc")
+        IO.File.WriteAllLines(txt, {String.Join(vbTab, ResourceTitles), "Baker" & vbTab & "Ann" & vbTab & "Tahoe" & vbTab & "K9" & New String(CChar(vbTab), 10) & "True" & vbTab & "7"})
+        ExpectFile(txt)
+        Ui.Expect("successfully converted", "OK")
+        ExpectFile(saved)
+        Ui.Expect("Do you want to import it", "Yes")
+        Ui.Expect("1 resources imported", "OK")
+        MenuOf("mnuConvertTabDelimitedFile")
+        Assert.Equal({Line("Baker", rest:="|||||||||True|7")}, IO.File.ReadAllLines(saved))
+        Assert.Equal({"Baker"}, myperson.Take(NumberOfResources).Select(Function(p) p.Name).ToArray)
+        Assert.Empty(Ui.Unexpected)
+    End Sub
+
+    <Fact>
+    Public Sub ConvertTabDelimitedFileRefusesAWrongKindAMissingNameOrABadActive()
+        Dim txt = Path.Combine(Folder, "bad.txt")
+        For Each bad In {"Baker|Tahoe|Kite|True|Kind of Resource on line 2 is incorrect", "|Tahoe|K9|True|Name on line 2 is blank", "Baker|Tahoe|K9|Yes|Active on line 2 is incorrect"}
+            Dim f = bad.Split("|"c)
+            IO.File.WriteAllLines(txt, {String.Join(vbTab, ResourceTitles), f(0) & vbTab & vbTab & f(1) & vbTab & f(2) & New String(CChar(vbTab), 10) & f(3) & vbTab})
+            ExpectFile(txt)
+            Ui.Expect(f(4), "OK")
+            Ui.Expect("Unable to convert tab file " & txt, "OK")
+            MenuOf("mnuConvertTabDelimitedFile")
+        Next
+        Assert.Empty(Ui.Unexpected)
+    End Sub
 End Class
