@@ -288,22 +288,24 @@ Public Class ResourceFileTests
                    Next
                    Ui.Click(u, "Accept")
                End Sub
+        Dim channel = Later(Sub(r)
+                                CType(Ui.Field(r, "lvwAlreadyUsed"), ListView).Items(0).Selected = True
+                                Ui.Click(r, "Accept")
+                            End Sub)
+        Dim card = Later(Sub(f)
+                             Ui.Expect(GetType(frmUsedRF).Name, channel)
+                             Ui.Expect(GetType(frmUsedSkillsAndQuals).Name, Later(tick))
+                             Ui.Expect(GetType(frmUsedSkillsAndQuals).Name, Later(tick))
+                             Ui.Expect(GetType(frmSelectQualifications).Name, Sub(q) Return)
+                             For Each picker In {"btnRF", "btnSkills", "btnQualifications"}
+                                 CType(Ui.Field(f, picker), Button).PerformClick()
+                             Next
+                             filled = {"txtChannelName", "txtRadioFrequencyReceive", "txtRadioFrequencyTransmit", "txtTone", "txtSkillsEquipment", "txtQualifications"}.Select(Function(n) CType(Ui.Field(f, n), Control).Text).ToArray
+                             Ui.Expect("Are you sure", "Yes")
+                             Ui.Click(f, "Cancel")
+                         End Sub)
         OpenView(file, Sub(v)
-                           Ui.Expect(GetType(frmAddNewCard).Name, Later(Sub(f)
-                                                                             Ui.Expect(GetType(frmUsedRF).Name, Later(Sub(r)
-                                                                                                                          CType(Ui.Field(r, "lvwAlreadyUsed"), ListView).Items(0).Selected = True
-                                                                                                                          Ui.Click(r, "Accept")
-                                                                                                                      End Sub))
-                                                                             Ui.Expect(GetType(frmUsedSkillsAndQuals).Name, Later(tick))
-                                                                             Ui.Expect(GetType(frmUsedSkillsAndQuals).Name, Later(tick))
-                                                                             Ui.Expect(GetType(frmSelectQualifications).Name, Sub(q) Return)
-                                                                             For Each picker In {"btnRF", "btnSkills", "btnQualifications"}
-                                                                                 CType(Ui.Field(f, picker), Button).PerformClick()
-                                                                             Next
-                                                                             filled = {"txtChannelName", "txtRadioFrequencyReceive", "txtRadioFrequencyTransmit", "txtTone", "txtSkillsEquipment", "txtQualifications"}.Select(Function(n) CType(Ui.Field(f, n), Control).Text).ToArray
-                                                                             Ui.Expect("Are you sure", "Yes")
-                                                                             Ui.Click(f, "Cancel")
-                                                                         End Sub))
+                           Ui.Expect(GetType(frmAddNewCard).Name, card)
                            Ui.Click(v, "Add New Resource")
                        End Sub)
         Assert.Equal({"Ch", "1", "2", "T", "Rope", "EMT, Nurse"}, filled)
