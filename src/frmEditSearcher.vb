@@ -46,8 +46,8 @@ Public Class frmEditSearcher
         ' Left Home and ETA have no unset state here. When the record holds NoDate, the pickers
         ' show the load time, and Accept writes both back, so accepting stores that time.
         If myperson(mResourceNumber).DateLeftHome = NoDate Then
-            DateLeftHome.Text = mydatetime.ToString()
-            TimeLeftHome.Text = mydatetime.ToString()
+            DateLeftHome.Text = MakeString.DateTimeToDateString(mydatetime)
+            TimeLeftHome.Text = MakeString.DateTimeToTimeString(mydatetime)
         Else
             DateLeftHome.Text = MakeString.DateTimeToDateString(myperson(mResourceNumber).DateLeftHome)
             TimeLeftHome.Text = MakeString.DateTimeToTimeString(myperson(mResourceNumber).DateLeftHome)
@@ -71,8 +71,8 @@ Public Class frmEditSearcher
             End If
         End If
         If myperson(mResourceNumber).DateETA = NoDate Then
-            DateETA.Text = mydatetime.ToString()
-            TimeETA.Text = mydatetime.ToString()
+            DateETA.Text = MakeString.DateTimeToDateString(mydatetime)
+            TimeETA.Text = MakeString.DateTimeToTimeString(mydatetime)
         Else
             DateETA.Text = MakeString.DateTimeToDateString(myperson(mResourceNumber).DateETA)
             TimeETA.Text = MakeString.DateTimeToTimeString(myperson(mResourceNumber).DateETA)
