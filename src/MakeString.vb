@@ -1957,14 +1957,15 @@ Found:
     End Function
 
     ''' <summary>
-    ''' In Visual Basic, "=" treats Nothing and "" as equal, so both give "".
+    ''' In Visual Basic, "=" treats Nothing and "" as equal, so both give "". A text box under Mono
+    ''' breaks lines with a bare line feed, so that is replaced too.
     ''' </summary>
     Public Shared Function ReplaceCRLFWithTwiddle(ByVal str As String) As String
         If str = Nothing Then Return ""
 
         If str.Length = 0 Then Return ""
 
-        Return Replace(str, vbCrLf, CommentSeperator)
+        Return Replace(Replace(str, vbCrLf, CommentSeperator), vbLf, CommentSeperator)
 
 
     End Function

@@ -205,7 +205,7 @@ Public Class frmEditSearcher
         myperson(mResourceNumber).ChannelName = txtChannelName.Text.Trim
         myperson(mResourceNumber).Tone = txtTone.Text.Trim
         myperson(mResourceNumber).Location = txtLocation.Text.Trim
-        myperson(mResourceNumber).Comments = txtComments.Text.Trim
+        myperson(mResourceNumber).Comments = ReplaceCRLFWithTwiddle(txtComments.Text.Trim)
         myperson(mResourceNumber).Location = txtLocation.Text.Trim
         Dim mydatetime As String
         ' Each date and time pair is joined as "date time" and parsed by StringToDateTime. This
