@@ -178,9 +178,9 @@ Partial Public Class frmSARTCards
     End Sub
 
     ''' <summary>
-    ''' A right or middle click on the form background cancels a pending move.
+    ''' A right or middle click on the form or board background cancels a pending move.
     ''' </summary>
-    Private Sub Form1_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown
+    Private Sub Form1_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown, Panel1.MouseDown
         If e.Button = MouseButtons.Right Or e.Button = MouseButtons.Middle Then
             If TypeOf (sender) Is Label Then
                 Dim mylabel As Label
@@ -389,7 +389,7 @@ Partial Public Class frmSARTCards
 
     ''' <summary>
     ''' Repacks one column in sorted order from row 0. Example: cards at rows 2, 5 and 9 end up at
-    ''' rows 0, 1 and 2, and rows 3 up to NumberOfResources - 1 are emptied.
+    ''' rows 0, 1 and 2, and rows 3 up to the last row are emptied.
     ''' </summary>
     Private Sub CloseUpSorted(ByVal whichcolumn As Integer)
         Dim i As Integer
@@ -410,7 +410,7 @@ Partial Public Class frmSARTCards
                 End If
             End If
         Next
-        For i = index To NumberOfResources - 1
+        For i = index To NumberOfLabels - 1
             EmptyLabel(i, whichcolumn)
         Next
     End Sub
@@ -438,9 +438,9 @@ Partial Public Class frmSARTCards
             MsgBox("That column is empty.", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, Title)
             Return
         End If
-        ' startAtRow is the highest occupied row; the column is refused when that row equals
-        ' NumberOfLabels.
-        If startAtRow = NumberOfLabels Then
+        ' startAtRow is the highest occupied row; the column is refused when that row is the last
+        ' one, NumberOfLabels - 1.
+        If startAtRow = NumberOfLabels - 1 Then
             MsgBox("The last slot is not empty.", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, Title)
             Return
         End If
