@@ -32,7 +32,7 @@ Public Class BoardTests
         Assert.Equal(0, myperson(Index("Balboa")).Column)
 
         Ui.Expect(GetType(frmOutOfService).Name, Sub(f)
-                                                     CType(Ui.Field(f, "rdoMechanical"), RadioButton).Checked = True
+                                                     Ui.Field(f, "rdoMechanical").Checked = True
                                                      Ui.Click(f, "Accept")
                                                  End Sub)
         Ui.Run(Sub()
@@ -85,7 +85,7 @@ Public Class BoardTests
         Ui.Run(Sub()
                    Move("Norder", Columns.CheckedIn)
                    RightClick(CardOf("Norder"))
-                   Ui.Call(Ui.Main, "ToolBar1_Click", Ui.Field(Ui.Main, "ToolBar1"), New ToolBarButtonClickEventArgs(CType(Ui.Field(Ui.Main, "Crew"), ToolBarButton)))
+                   Ui.Call(Ui.Main, "ToolBar1_Click", Ui.Field(Ui.Main, "ToolBar1"), New ToolBarButtonClickEventArgs(Ui.Field(Ui.Main, "Crew")))
                End Sub)
         Assert.Equal("Crew", myperson(Index("Bravo (1)")).KindOfResource)
 
@@ -120,8 +120,8 @@ Public Class BoardTests
         Ui.NewIncident()
         Ui.OpenDemo()
         Ui.Expect(GetType(frmEditSearcher).Name, Sub(f)
-                                                     CType(Ui.Field(f, "cboList"), ComboBox).Text = "Helicopter"
-                                                     CType(Ui.Field(f, "txtComments"), TextBox).Text = "one" & Environment.NewLine & "two"
+                                                     Ui.Field(f, "cboList").Text = "Helicopter"
+                                                     Ui.Field(f, "txtComments").Text = "one" & Environment.NewLine & "two"
                                                      Ui.Click(f, "Accept")
                                                  End Sub)
         Ui.Run(Sub() DoubleClick(CardOf("Balboa")))
@@ -156,7 +156,7 @@ Public Class BoardTests
                End Sub)
         EditOrRemove("Alpha (2)", "rdoEdit", 2)
         Ui.Expect(GetType(frmEditTeam).Name, Sub(f)
-                                                 CType(Ui.Field(f, "txtTeamName"), TextBox).Text = "Charlie"
+                                                 Ui.Field(f, "txtTeamName").Text = "Charlie"
                                                  Ui.Click(f, "Accept")
                                              End Sub)
         Ui.Run(Sub() DoubleClick(CardOf("Alpha (2)")))
@@ -184,21 +184,11 @@ Public Class BoardTests
         Ui.OpenDemo()
         MakeTeam("Wiser", "Alpha")
         Dim slot As Label = CardOf("Sciuto")
-        Dim tips = Ui.Run(Function()
-                              Dim tip As New List(Of String)
-                              For Each card In {CardOf("Alpha (1)"), slot}
-                                  Ui.Call(Ui.Main, "Label_MouseHover", card, EventArgs.Empty)
-                                  tip.Add(CType(Ui.Field(Ui.Main, "ToolTip1"), ToolTip).GetToolTip(card))
-                              Next
-                              Move("Sciuto", Columns.CheckedIn)
-                              Ui.Call(Ui.Main, "Label_MouseHover", slot, EventArgs.Empty)
-                              tip.Add(CType(Ui.Field(Ui.Main, "ToolTip1"), ToolTip).GetToolTip(slot))
-                              Return tip
-                          End Function)
-        Assert.StartsWith("Alpha (1)" & vbCrLf & "Agency: SAR" & vbCrLf & "Resource: Aircraft", tips(0))
-        Assert.EndsWith("Team Members:" & vbCrLf & "Bud Wiser, Settler Forest Service, ATV/Snowmobile", tips(0))
-        Assert.StartsWith("Abby Sciuto" & vbCrLf & "ID: ", tips(1))
-        Assert.Equal("Resource", tips(2))
+        Assert.StartsWith("Alpha (1)" & vbCrLf & "Agency: SAR" & vbCrLf & "Resource: Aircraft", Hover(CardOf("Alpha (1)")))
+        Assert.EndsWith("Team Members:" & vbCrLf & "Bud Wiser, Settler Forest Service, ATV/Snowmobile", Hover(CardOf("Alpha (1)")))
+        Assert.StartsWith("Abby Sciuto" & vbCrLf & "ID: ", Hover(slot))
+        Ui.Run(Sub() Move("Sciuto", Columns.CheckedIn))
+        Assert.Equal("Resource", Hover(slot))
     End Sub
 
     <Fact>
@@ -218,7 +208,7 @@ Public Class BoardTests
 
         Ui.Expect("Sorted.  Undo sort?", "Yes")
         Ui.Menu("mnuSortByAgency")
-        Assert.Equal(Column(0).Take(3), {"Balboa, Rocky", "Wiser, Bud", "Norder, Laurie"})
+        Assert.Equal({"Balboa, Rocky", "Wiser, Bud", "Norder, Laurie"}, Column(0).Take(3))
         For row = 0 To NumberOfResources - 1
             Assert.Equal(CInt(Globals.labels(row, 0).Tag), myperson(Labels.GetResourceNumberFromRow(row, 0)).ID)
         Next
@@ -296,7 +286,7 @@ Public Class BoardTests
         Ui.NewIncident()
         Ui.OpenDemo()
         Ui.Menu("mnuDisplayKindsOfResources")
-        Dim kinds = CType(Ui.Field(Ui.Main, "F2"), Form)
+        Dim kinds As Form = Ui.Field(Ui.Main, "F2")
         Dim before = frmKindOfResource.Table(0).Image
         Try
             Assert.True(kinds.Visible)
@@ -337,6 +327,16 @@ Public Class BoardTests
         Return CStr(strLog(strLog.Count - 1))
     End Function
 
+    ''' <summary>
+    ''' The tooltip the card or slot shows once the mouse rests on it.
+    ''' </summary>
+    Private Shared Function Hover(ByVal target As Label) As String
+        Return Ui.Run(Function()
+                          Ui.Call(Ui.Main, "Label_MouseHover", target, EventArgs.Empty)
+                          Return CStr(Ui.Field(Ui.Main, "ToolTip1").GetToolTip(target))
+                      End Function)
+    End Function
+
     Private Shared Sub RightClick(ByVal target As Label)
         Ui.Call(Ui.Main, "lblLabelMouseDown", target, RightButton)
     End Sub
@@ -355,8 +355,8 @@ Public Class BoardTests
 
     Private Shared Sub ExpectTeamName(ByVal team As String)
         Ui.Expect(GetType(frmCreateTeam).Name, Sub(f)
-                                                   CType(Ui.Field(f, "txtTeamName"), TextBox).Text = team
-                                                   CType(Ui.Field(f, "cboList"), ComboBox).Text = "SAR"
+                                                   Ui.Field(f, "txtTeamName").Text = team
+                                                   Ui.Field(f, "cboList").Text = "SAR"
                                                    Ui.Click(f, "Accept")
                                                End Sub)
     End Sub
@@ -375,8 +375,8 @@ Public Class BoardTests
 
     Private Shared Sub EditOrRemove(ByVal team As String, ByVal choice As String, ByVal entry As Integer)
         Later(GetType(frmEditOrRemove).Name, Sub(f)
-                                                     CType(Ui.Field(f, "cboList"), ComboBox).SelectedIndex = entry
-                                                     CType(Ui.Field(f, choice), RadioButton).Checked = True
+                                                     Ui.Field(f, "cboList").SelectedIndex = entry
+                                                     Ui.Field(f, choice).Checked = True
                                                      Ui.Click(f, "Accept")
                                                  End Sub)
     End Sub
@@ -411,14 +411,14 @@ Public Class BoardTests
     ''' </summary>
     Private Shared Sub AddCard(ByVal name As String, ByVal comments As String, ByVal choice As String, ByVal file As String, ByVal message As String)
         Later(GetType(frmAddNewCard).Name, Sub(f)
-                                                   CType(Ui.Field(f, "txtName"), TextBox).Text = name
-                                                   CType(Ui.Field(f, "cboAgency"), ComboBox).Text = "County"
-                                                   CType(Ui.Field(f, "txtComments"), TextBox).Text = comments
+                                                   Ui.Field(f, "txtName").Text = name
+                                                   Ui.Field(f, "cboAgency").Text = "County"
+                                                   Ui.Field(f, "txtComments").Text = comments
                                                    Ui.Click(f, "Accept")
                                                    If f.Visible Then f.Close() ' the card was refused
                                                End Sub)
         Later(GetType(frmCreateOrAppendCard).Name, Sub(f)
-                                                           CType(Ui.Field(f, choice), RadioButton).Checked = True
+                                                           Ui.Field(f, choice).Checked = True
                                                            Ui.Click(f, "Accept")
                                                        End Sub)
         ExpectFile(file)
