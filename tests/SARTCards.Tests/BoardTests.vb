@@ -374,7 +374,7 @@ Public Class BoardTests
     End Sub
 
     Private Shared Sub EditOrRemove(ByVal team As String, ByVal choice As String, ByVal entry As Integer)
-        Later(GetType(frmEditOrRemove).Name, Sub(f)
+        Ui.Expect(GetType(frmEditOrRemove).Name, Sub(f)
                                                      Ui.Field(f, "cboList").SelectedIndex = entry
                                                      Ui.Field(f, choice).Checked = True
                                                      Ui.Click(f, "Accept")
@@ -382,25 +382,10 @@ Public Class BoardTests
     End Sub
 
     ''' <summary>
-    ''' Answers a dialog whose answer opens further dialogs: after the answering timer's tick, which
-    ''' does not tick again under Mono until it returns.
-    ''' </summary>
-    Private Shared Sub Later(ByVal text As String, ByVal answer As Action(Of Form))
-        Ui.Expect(text, Sub(f) f.BeginInvoke(New MethodInvoker(Sub()
-                                                                    Try
-                                                                        answer(f)
-                                                                    Catch ex As Exception
-                                                                        Ui.Unexpected.Add(f.Text & " (" & ex.Message & ")")
-                                                                        f.Close()
-                                                                    End Try
-                                                                End Sub)))
-    End Sub
-
-    ''' <summary>
     ''' Answers the next file dialog (Save As or Open) with the file.
     ''' </summary>
     Private Shared Sub ExpectFile(ByVal file As String)
-        Later("DialogForm", Sub(f)
+        Ui.Expect("DialogForm", Sub(f)
                                     Ui.Find(Of ComboBox)(f, Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
                                     Ui.Click(f, f.Text.Replace(" As", ""))
                                 End Sub)
@@ -410,14 +395,15 @@ Public Class BoardTests
     ''' Double-clicks an empty slot and fills Add New Card, then Create Or Append and its file.
     ''' </summary>
     Private Shared Sub AddCard(ByVal name As String, ByVal comments As String, ByVal choice As String, ByVal file As String, ByVal message As String)
-        Later(GetType(frmAddNewCard).Name, Sub(f)
+        Ui.Expect(GetType(frmAddNewCard).Name, Sub(f)
                                                    Ui.Field(f, "txtName").Text = name
                                                    Ui.Field(f, "cboAgency").Text = "County"
+                                                   Ui.Field(f, "cboList").SelectedItem = "Aircraft"
                                                    Ui.Field(f, "txtComments").Text = comments
                                                    Ui.Click(f, "Accept")
                                                    If f.Visible Then f.Close() ' the card was refused
                                                End Sub)
-        Later(GetType(frmCreateOrAppendCard).Name, Sub(f)
+        Ui.Expect(GetType(frmCreateOrAppendCard).Name, Sub(f)
                                                            Ui.Field(f, choice).Checked = True
                                                            Ui.Click(f, "Accept")
                                                        End Sub)

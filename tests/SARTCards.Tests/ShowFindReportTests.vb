@@ -239,13 +239,13 @@ Public Class ShowFindReportTests
     ''' </summary>
     Private Shared Function Pick(ByVal window As String, ByVal value As String) As List(Of String)
         Dim offered As New List(Of String)
-        Ui.Expect(window, Sub(f) f.BeginInvoke(New MethodInvoker(Sub()
-                                                                     Dim box = Ui.Find(Of Control)(f, Function(c) c.Name = "txtSearch" OrElse c.Name = "cboList")
-                                                                     If TypeOf box Is ComboBox Then offered.AddRange(CType(box, ComboBox).Items.Cast(Of String))
-                                                                     box.Text = value
-                                                                     Ui.Click(f, "Accept")
-                                                                     If f.Visible Then f.Close()
-                                                                 End Sub)))
+        Ui.Expect(window, Sub(f)
+                                Dim box = Ui.Find(Of Control)(f, Function(c) c.Name = "txtSearch" OrElse c.Name = "cboList")
+                                If TypeOf box Is ComboBox Then offered.AddRange(CType(box, ComboBox).Items.Cast(Of String))
+                                box.Text = value
+                                Ui.Click(f, "Accept")
+                                If f.Visible Then f.Close()
+                          End Sub)
         Return offered
     End Function
 
