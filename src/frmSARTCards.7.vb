@@ -366,10 +366,8 @@ Partial Public Class frmSARTCards
 	Public Function CreateScreenshot(ByVal Capture As captureArea) As Bitmap
 
 		Dim g As Drawing.Graphics
-		Dim wOther As IntPtr
 		Dim rc As Rectangle
 		Dim bmp As Bitmap
-		Dim sz As Integer
 
 		If Capture = captureArea.Form Then
 			' just the application
@@ -383,20 +381,13 @@ Partial Public Class frmSARTCards
 		' The copy below fills only its top-left 800x600.
 		bmp = New Bitmap(rc.Right, rc.Bottom)
 		g = Graphics.FromImage(bmp)
-		' GetDC(0) returns the whole screen's device context, so the capture copies whatever
-		' is drawn on screen there, including windows lying over the form.
-		sz = GetDC(0)
-		wOther = g.GetHdc
-
+		' CopyFromScreen copies from the whole screen, so the capture holds whatever is drawn
+		' on screen there, including windows lying over the form.
 		If Capture = captureArea.Form Then
-			BitBlt(wOther.ToInt32, 0, 0, rc.Width, rc.Height, sz, Me.Left, Me.Top, SRCCOPY)
+			g.CopyFromScreen(Me.Left, Me.Top, 0, 0, rc.Size)
 		Else
-			BitBlt(wOther.ToInt32, 0, 0, rc.Right, rc.Bottom, sz, Screen.PrimaryScreen.Bounds.Left, Screen.PrimaryScreen.Bounds.Top, SRCCOPY)
+			g.CopyFromScreen(Screen.PrimaryScreen.Bounds.Left, Screen.PrimaryScreen.Bounds.Top, 0, 0, New Size(rc.Right, rc.Bottom))
 		End If
-
-		' Both device contexts are released here, in reverse order of acquisition.
-		g.ReleaseHdc(wOther)
-		ReleaseDC(0, sz)
 
 		Return bmp
 	End Function
@@ -452,7 +443,8 @@ Partial Public Class frmSARTCards
 			If file.Length > 0 Then
 				' The pause and DoEvents let the save dialog close and the form repaint before
 				' the pixels are copied. Without them, parts of the dialog can end up in the
-				' image.
+				' image. The first DoEvents sends the close to the display (Mono under X).
+				Application.DoEvents()
 				Thread.Sleep(1000)
 				Application.DoEvents()
 
