@@ -27,12 +27,6 @@ Public Class frmSelectPrinter
             ComboBox1.Items.Add(Matrix)
         Next
 
-        ' With Control held, the dialog accepts at once, before any printer is preselected.
-        If ControlKeyWasPressed Then
-            btnAccept_Click(Nothing, Nothing)
-            Exit Sub
-        End If
-
         '   Default printer is selected
         For i = 0 To ComboBox1.Items.Count - 1
             ' ComboBox1 is sorted, so the default is found by exact, case-sensitive name rather
@@ -42,6 +36,12 @@ Public Class frmSelectPrinter
                 ComboBox1.SelectedIndex = i
             End If
         Next
+
+        ' With Control held, the dialog accepts the default printer at once.
+        If ControlKeyWasPressed Then
+            btnAccept_Click(Nothing, Nothing)
+            Exit Sub
+        End If
 
     End Sub
 
