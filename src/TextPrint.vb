@@ -44,7 +44,10 @@ Public Class TextPrint
         MyBase.OnPrintPage(e)
         Dim charactersOnPage As Integer
         Dim linesOnPage As Integer
-        Dim area As New RectangleF(e.MarginBounds.Left, e.MarginBounds.Top, e.MarginBounds.Width, e.MarginBounds.Height)
+        ' Laid out in points, as Mono's printing measures and draws text in points whatever the page
+        ' unit; the margins, in hundredths of an inch, are turned into points.
+        e.Graphics.PageUnit = GraphicsUnit.Point
+        Dim area As New RectangleF(e.MarginBounds.Left * 0.72F, e.MarginBounds.Top * 0.72F, e.MarginBounds.Width * 0.72F, e.MarginBounds.Height * 0.72F)
         Dim format As New StringFormat(StringFormatFlags.LineLimit)
         format.Trimming = StringTrimming.Word
         Dim rest As String = mText.Substring(mCurrentChar)
