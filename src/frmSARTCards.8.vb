@@ -667,7 +667,7 @@ Partial Public Class frmSARTCards
         Return True
     End Function
 
-    Private Sub mnuSARAZ_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSARAZ.Click
+    Private Sub mnuSARAZ_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuNORVAREX.Click
         Try
             System.Diagnostics.Process.Start("http://saraz.org/")
 
