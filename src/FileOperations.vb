@@ -289,8 +289,9 @@ Public Class FileOperations
         End Select
     End Function
     ''' <summary>
-    ''' Writes to the save folder when resources exist, otherwise to the desktop on XP or to the C:\
-    ''' root. FileMode.Append creates the file when it is missing.
+    ''' Writes to the save folder when resources exist, otherwise to the desktop on XP or to the root
+    ''' of the program's drive (C:\ as a rule, / under Mono). FileMode.Append creates the file when it
+    ''' is missing.
     ''' </summary>
     Public Shared Function WriteToBugFile(ByVal strMessage As String) As Boolean
         Dim fsBugReport As FileStream
@@ -304,7 +305,7 @@ Public Class FileOperations
             If mydebug.IsXP = True Then
                 strFolder = Environment.GetEnvironmentVariable("USERPROFILE") & "\Desktop"
             Else
-                strFolder = "C:\"
+                strFolder = CurrentDrive(Globals.ApplicationFolder)
             End If
         End If
         strBugFilename = CombinePathAndBaseFileName(strFolder, "SART-CardsBugReport.txt")

@@ -61,7 +61,7 @@ Private Const SM_SERVERR2 As Integer = 89
             If IsXP() Then
                 head = head & "This error message has been copied to the file SART-CardsBugReport.txt on your desktop." & vbNewLine
             Else
-                head = head & "The file SART-CardsBugReport.txt has been created in C:\." & vbNewLine
+                head = head & "The file SART-CardsBugReport.txt has been created in " & FileOperations.CurrentDrive(Globals.ApplicationFolder) & "." & vbNewLine
             End If
         End If
         head = head & "Please email it to Sam Carter, sam.carter@mail.example. " & vbNewLine
@@ -234,8 +234,8 @@ Private Const SM_SERVERR2 As Integer = 89
 #End Region
     ''' <summary>
     ''' Returns a name plus a version suffix. A major, minor or product-type combination not listed
-    ''' leaves the Select without a Return, and the result is Nothing. On an exception it shows the
-    ''' last error code and returns an empty string.
+    ''' leaves the Select without a Return, and the result is Nothing. Where the Windows calls fail
+    ''' (no kernel32, as under Mono) it returns .NET's own name of the system.
     ''' </summary>
     Public Shared Function OS_Version() As String
         'Fixed: Now works under NT flavours earlier than 2000
@@ -346,9 +346,9 @@ Private Const SM_SERVERR2 As Integer = 89
                 End Select
             End If
         Catch
-            res = CInt(GetLastError)
-            MessageBox.Show(res.ToString)
-            Return String.Empty
+            ' The Windows calls (kernel32) are not to be had elsewhere, as under Mono: .NET names
+            ' the system instead.
+            Return Environment.OSVersion.VersionString
         End Try
 
     End Function
