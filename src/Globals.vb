@@ -458,7 +458,14 @@ Public Class Globals
   Public Shared ApplicationFolder As String
   Public Shared FolderSaveName As String
 
-  Public Shared ResourcesExist As Boolean = False
+  ''' <summary>
+  ''' Resources exist while an incident is in progress.
+  ''' </summary>
+  Public Shared ReadOnly Property ResourcesExist As Boolean
+    Get
+      Return SearchInProgress
+    End Get
+  End Property
   Public Shared HelpExists As Boolean
 
   Public Shared Success As MenuReturnValues

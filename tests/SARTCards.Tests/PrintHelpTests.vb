@@ -227,17 +227,16 @@ Public Class PrintHelpTests
 
     <Fact>
     Public Sub CrashReportIsShownWrittenAndZippedWithTheIncidentFolder()
-        Ui.Start()
+        Ui.NewIncident()
+        Ui.OpenDemo()
         IO.File.WriteAllText(Path.Combine(Temp, "incident.sts"), "status")
         Dim folder = FolderSaveName
         Try
             FolderSaveName = Temp & "/"
-            ResourcesExist = True
             Ui.Expect("Sorry, you have uncovered a bug", "OK")
             Ui.Run(Sub() mydebug.m("Something failed", "   at SomeWhere()", True))
         Finally
             FolderSaveName = folder
-            ResourcesExist = False
         End Try
         Dim report = IO.File.ReadAllText(Path.Combine(Temp, "SART-CardsBugReport.txt"))
         Assert.Contains("You are logged on as " & Environment.UserName & " with", report)
