@@ -244,7 +244,7 @@ Public Class BoardTests
                End Sub)
         Dim file As String = Path.Combine(Path.GetTempPath, "board" & Guid.NewGuid.ToString("N") & ".txt")
         Try
-            ExpectFile(file)
+            Ui.ExpectFile(file)
             Ui.Expect(" created", "OK")
             Ui.Menu("mnuPrintTCardToFile")
             Dim text = IO.File.ReadAllText(file)
@@ -382,16 +382,6 @@ Public Class BoardTests
     End Sub
 
     ''' <summary>
-    ''' Answers the next file dialog (Save As or Open) with the file.
-    ''' </summary>
-    Private Shared Sub ExpectFile(ByVal file As String)
-        Ui.Expect("DialogForm", Sub(f)
-                                    Ui.Find(Of ComboBox)(f, Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                                    Ui.Click(f, f.Text.Replace(" As", ""))
-                                End Sub)
-    End Sub
-
-    ''' <summary>
     ''' Double-clicks an empty slot and fills Add New Card, then Create Or Append and its file.
     ''' </summary>
     Private Shared Sub AddCard(ByVal name As String, ByVal comments As String, ByVal choice As String, ByVal file As String, ByVal message As String)
@@ -407,7 +397,7 @@ Public Class BoardTests
                                                            Ui.Field(f, choice).Checked = True
                                                            Ui.Click(f, "Accept")
                                                        End Sub)
-        ExpectFile(file)
+        Ui.ExpectFile(file)
         Ui.Expect(message, "OK")
         Ui.Run(Sub() DoubleClick(Globals.labels(5, Columns.Available)))
     End Sub

@@ -18,16 +18,6 @@ Public Class IncidentFileTests
         Directory.Delete(Folder, True)
     End Sub
 
-    ''' <summary>
-    ''' Answers the next file dialog with a file of the test folder.
-    ''' </summary>
-    Private Sub ExpectFile(ByVal name As String)
-        Ui.Expect("DialogForm", Sub(f)
-                                    Ui.Find(Of ComboBox)(f, Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = Path.Combine(Folder, name)
-                                    Ui.Click(f, If(f.Text.StartsWith("Save"), "Save", "Open"))
-                                End Sub)
-    End Sub
-
     Private Sub ExpectPeriod(ByVal period As Integer)
         Ui.Expect(GetType(frmOperationalPeriod).Name, Sub(f)
                                                           CType(Ui.Field(f, "NumericUpDown1"), NumericUpDown).Value = period
@@ -59,7 +49,7 @@ Public Class IncidentFileTests
         File.WriteAllText(InFolder("incident.sta"), String.Join(vbCrLf, lines) & vbCrLf)
         File.WriteAllText(InFolder("incident.stl"), "12/15/2026 08:30 hrs   Operational Period 4.")
         File.WriteAllText(InFolder("incident.sto"), " SAR T-Cards: Operational Period 4")
-        ExpectFile("incident.sta")
+        Ui.ExpectFile(InFolder("incident.sta"))
         Ui.Menu("mnuOpenStatus")
         Return lines
     End Function
@@ -88,13 +78,13 @@ Public Class IncidentFileTests
     Public Sub ImportResourceFilePutsItsResourcesOnTheBoardAndRefusesAWrongFile()
         Ui.NewIncident()
         File.WriteAllText(InFolder("wrong.stc"), "Hardy|Ann|Hill SAR|" & vbCrLf)
-        ExpectFile("wrong.stc")
+        Ui.ExpectFile(InFolder("wrong.stc"))
         Ui.Expect("Not a valid file", "OK")
         Ui.Menu("mnuOpenResourceFile")
         Assert.Equal(0, NumberOfResources)
 
         File.WriteAllLines(InFolder("people.stc"), {"Hardy|Ann|Hill SAR|Ground Searcher||||||||||True||", "Laurel|Stan|Hill SAR|K9||||||||||True||"})
-        ExpectFile("people.stc")
+        Ui.ExpectFile(InFolder("people.stc"))
         Ui.Expect("2 resources imported.", "OK")
         ExpectPeriod(5)
         Ui.Menu("mnuOpenResourceFile")
@@ -112,7 +102,7 @@ Public Class IncidentFileTests
         Assert.Equal(" SAR T-Cards: Operational Period 4", Ui.Main.Text)
         Assert.Equal("12/15/2026 08:30 hrs   Operational Period 4.", CStr(strLog(0)))
 
-        ExpectFile("again")
+        Ui.ExpectFile(InFolder("again"))
         Ui.Expect("again.sta saved", "OK")
         Ui.Menu("mnuSaveStatus")
         Assert.Equal(File.ReadAllText(InFolder("incident.sta")), File.ReadAllText(InFolder("again.sta")))
@@ -125,7 +115,7 @@ Public Class IncidentFileTests
     Public Sub SavePartialStatusWritesTheChosenColumnsWithTheTeamsCrew()
         Ui.NewIncident()
         Dim lines = OpenIncident()
-        ExpectFile("partial")
+        Ui.ExpectFile(InFolder("partial"))
         Ui.Expect("partial.sta saved", "OK")
         Ui.Expect(GetType(frmSavePatialStatus).Name, Sub(f)
                                                          CType(Ui.Field(f, "cboAvailable"), CheckBox).Checked = False
@@ -145,7 +135,7 @@ Public Class IncidentFileTests
         Try
             Ui.Menu("mnuEvery5LogEntries")
             Ui.Expect("every 5 log entries", "Yes")
-            ExpectFile("remind")
+            Ui.ExpectFile(InFolder("remind"))
             Ui.Expect("remind.sta saved", "OK")
             Ui.Expect("every 5 log entries", "No")
             Ui.Run(Sub()
@@ -211,7 +201,7 @@ Public Class IncidentFileTests
             CType(Ui.Field(f, "mnuClearHighlight"), MenuItem).PerformClick()
             box.Select(0, 1)
             cleared = box.SelectionColor
-            ExpectFile("incident.log")
+            Ui.ExpectFile(InFolder("incident.log"))
             Ui.Expect("incident.log saved", "OK")
             CType(Ui.Field(f, "mnuSave"), MenuItem).PerformClick()
             f.Close()
@@ -253,7 +243,7 @@ Public Class IncidentFileTests
             Assert.False(closing)
             Ui.Expect("Are you sure you want to exit?", "Yes")
             Ui.Expect("Would you like to save its status?", "Yes")
-            ExpectFile("exit")
+            Ui.ExpectFile(InFolder("exit"))
             Ui.Expect("exit.sta saved", "OK")
             Ui.Menu("mnuExit")
             Assert.True(closing)

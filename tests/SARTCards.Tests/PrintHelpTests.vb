@@ -28,7 +28,7 @@ Public Class PrintHelpTests
     Public Sub PrintScreenToJpgFileSavesAPictureOfTheWindow()
         Ui.NewIncident()
         Dim file = Path.Combine(Temp, "board.jpg")
-        Ui.Expect("Save As", Sub(f) ChooseFile(f, file, "Save"))
+        Ui.ExpectFile(file)
         Ui.Menu("mnuPrintToBMPFile")
         Using picture As New Bitmap(file)
             ' Sized to the window's right and bottom edges; the window is in its top left corner.
@@ -90,7 +90,7 @@ Public Class PrintHelpTests
         Ui.NewIncident()
         Dim file = Path.Combine(Temp, "people." & ResourceFileExtension)
         IO.File.WriteAllText(file, MakeString.MakeResourceStringForDataBase("Holmes", "Sherlock", "Baker Street SAR", "Ground Searcher", "", "", "", "", "", "Tracking", "", "", "", True, "7"))
-        Ui.Expect("Open", Sub(f) ChooseFile(f, file, "Open"))
+        Ui.ExpectFile(file)
         Ui.Expect(GetType(frmDatabaseView).Name, Sub(f) Later(f, "mnuPrintToPrinter"))
         Ui.Expect(GetType(frmSelectPrinter).Name, "Accept")
         Dim text = Printed(Sub() Ui.Menu("mnuViewResourceFile"), "pdftotext {0} -", "Holmes")
@@ -281,14 +281,6 @@ Public Class PrintHelpTests
                                                  CType(Ui.Field(dialog, item), MenuItem).PerformClick()
                                                  dialog.Close()
                                              End Sub))
-    End Sub
-
-    ''' <summary>
-    ''' Answers Mono's file dialog: types the path and presses the button.
-    ''' </summary>
-    Private Shared Sub ChooseFile(ByVal dialog As Form, ByVal file As String, ByVal button As String)
-        Ui.Find(Of ComboBox)(dialog, Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-        Ui.Click(dialog, button)
     End Sub
 
     ''' <summary>

@@ -57,17 +57,6 @@ Public Class ResourceFileTests
     End Sub
 
     ''' <summary>
-    ''' Answers the next Open or Save dialog with the file given.
-    ''' </summary>
-    Private Shared Sub ExpectFile(ByVal file As String)
-        Ui.Expect("DialogForm", Sub(f)
-                                    Dim dialog = Ui.Field(f, "owner")
-                                    CType(Ui.Field(dialog, "fileNameComboBox"), ComboBox).Text = file
-                                    CType(Ui.Field(dialog, "openSaveButton"), Button).PerformClick()
-                                End Sub)
-    End Sub
-
-    ''' <summary>
     ''' Answers the next database view: the code is run on it, then it is closed.
     ''' </summary>
     Private Shared Sub ExpectView(ByVal code As Action(Of frmDatabaseView))
@@ -81,7 +70,7 @@ Public Class ResourceFileTests
     ''' Resource File > Open Resource File on the file, with the view answered as ExpectView does.
     ''' </summary>
     Private Shared Sub OpenView(ByVal file As String, ByVal code As Action(Of frmDatabaseView))
-        ExpectFile(file)
+        Ui.ExpectFile(file)
         ExpectView(code)
         MenuOf("mnuViewResourceFile")
     End Sub
@@ -102,7 +91,7 @@ Public Class ResourceFileTests
     Public Sub CreateResourceFileMakesAnEmptyFileAndShowsItsView()
         Dim file = Path.Combine(Folder, "new.stc")
         Dim count As Integer = -1
-        ExpectFile(file)
+        Ui.ExpectFile(file)
         Ui.Expect("created", "OK")
         ExpectView(Sub(v) count = Rows(v).Items.Count)
         MenuOf("mnuCreateResourceFile")
@@ -218,10 +207,10 @@ Public Class ResourceFileTests
         Dim file = Stc("export", person)
         Dim saved = Path.Combine(Folder, "out.stc"), csv = Path.Combine(Folder, "out.csv")
         OpenView(file, Sub(v)
-                           ExpectFile(saved)
+                           Ui.ExpectFile(saved)
                            Ui.Expect("created", "OK")
                            Pick(v, "mnuExportAllToFile")
-                           ExpectFile(csv)
+                           Ui.ExpectFile(csv)
                            Ui.Expect("created", "OK")
                            Pick(v, "mnuExportToCSVFile")
                        End Sub)
@@ -236,9 +225,9 @@ Public Class ResourceFileTests
         Dim other = Stc("other", Line("Baker"), Line("Moss"))
         Dim saved = Path.Combine(Folder, "merged.stc")
         OpenView(file, Sub(v)
-                           ExpectFile(other)
+                           Ui.ExpectFile(other)
                            Ui.Expect("1 resources imported." & vbCrLf & "1 duplicates not imported.", "OK")
-                           ExpectFile(saved)
+                           Ui.ExpectFile(saved)
                            Ui.Expect("created", "OK")
                            Pick(v, "mnuImport")
                        End Sub)
@@ -252,10 +241,10 @@ Public Class ResourceFileTests
         Dim file = Stc("print", Line("Baker", rest:="||||5551234567|||Night||True|"))
         Dim txt = Path.Combine(Folder, "list.txt"), csv = Path.Combine(Folder, "list.csv")
         OpenView(file, Sub(v)
-                           ExpectFile(txt)
+                           Ui.ExpectFile(txt)
                            Ui.Expect("created", "OK")
                            Pick(v, "mnuPrintToFile")
-                           ExpectFile(csv)
+                           Ui.ExpectFile(csv)
                            Ui.Expect("created", "OK")
                            Pick(v, "mnuToCSVFile")
                        End Sub)
@@ -316,9 +305,9 @@ Public Class ResourceFileTests
     Public Sub ConvertTabDelimitedFileMakesAResourceFileAndLoadsItOnTheBoard()
         Dim txt = Path.Combine(Folder, "tab.txt"), saved = Path.Combine(Folder, "tab.stc")
         IO.File.WriteAllLines(txt, {String.Join(vbTab, ResourceTitles), "Baker" & vbTab & "Ann" & vbTab & "Tahoe" & vbTab & "K9" & New String(CChar(vbTab), 10) & "True" & vbTab & "7"})
-        ExpectFile(txt)
+        Ui.ExpectFile(txt)
         Ui.Expect("successfully converted", "OK")
-        ExpectFile(saved)
+        Ui.ExpectFile(saved)
         Ui.Expect("Do you want to import it", "Yes")
         Ui.Expect("1 resources imported", "OK")
         MenuOf("mnuConvertTabDelimitedFile")
@@ -333,7 +322,7 @@ Public Class ResourceFileTests
         For Each bad In {"Baker|Tahoe|Kite|True|Kind of Resource on line 2 is incorrect", "|Tahoe|K9|True|Name on line 2 is blank", "Baker|Tahoe|K9|Yes|Active on line 2 is incorrect"}
             Dim f = bad.Split("|"c)
             IO.File.WriteAllLines(txt, {String.Join(vbTab, ResourceTitles), f(0) & vbTab & vbTab & f(1) & vbTab & f(2) & New String(CChar(vbTab), 10) & f(3) & vbTab})
-            ExpectFile(txt)
+            Ui.ExpectFile(txt)
             Ui.Expect(f(4), "OK")
             Ui.Expect("Unable to convert tab file " & txt, "OK")
             MenuOf("mnuConvertTabDelimitedFile")

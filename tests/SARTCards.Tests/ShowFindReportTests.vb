@@ -270,10 +270,7 @@ Public Class ShowFindReportTests
     ''' </summary>
     Private Shared Function Csv(ByVal f As Form, ByVal handler As String) As String()
         Dim file = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString("N") & ".csv")
-        Ui.Expect("Save As", Sub(d)
-                                 Ui.Find(Of ComboBox)(d, Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                                 Ui.Click(d, "Save")
-                             End Sub)
+        Ui.ExpectFile(file)
         Ui.Expect(" created", "OK")
         Ui.Call(f, handler, Nothing, EventArgs.Empty)
         Try

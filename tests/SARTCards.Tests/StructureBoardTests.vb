@@ -62,10 +62,7 @@ Public Class StructureBoardTests
     ''' </summary>
     Private Shared Sub SaveJpg(ByVal f As Form, ByVal card As Label)
         Dim file = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString & ".jpg")
-        Ui.Expect("Save", Sub(d)
-                              Ui.Find(Of ComboBox)(d, Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
-                              Ui.Click(d, "Save")
-                          End Sub)
+        Ui.ExpectFile(file)
         Ui.Run(Sub() Item(f, "mnuSaveToJPGFile").PerformClick())
         Try
             Using bmp As New Bitmap(file)

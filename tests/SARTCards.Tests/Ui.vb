@@ -92,6 +92,17 @@ Public Module Ui
     End Sub
 
     ''' <summary>
+    ''' Queues the answer to the next file dialog (Open, Save As): the path typed, then its Open or
+    ''' Save button.
+    ''' </summary>
+    Public Sub ExpectFile(ByVal file As String)
+        Expect("DialogForm", Sub(f)
+                                 Find(Of ComboBox)(f, Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                                 Click(f, If(f.Text.StartsWith("Save"), "Save", "Open"))
+                             End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Runs code on the UI thread, as the user's click would, and waits until it and the dialogs it
     ''' opens are done. Answers that nothing used are dropped and reported.
     ''' </summary>
