@@ -377,8 +377,8 @@ Public Class FileOpsReadWriteText
 
 
     ''' <summary>
-    ''' Name after the last backslash, cut at its first dot: "C:\Data\notes.old.txt" gives "notes".
-    ''' A path with no backslash is used whole.
+    ''' Name after the last backslash or slash, cut at its first dot: "C:\Data\notes.old.txt" gives
+    ''' "notes". A path with neither is used whole.
     ''' </summary>
     Private Function GetFileName(ByVal flname As String) As String
 
@@ -386,7 +386,7 @@ Public Class FileOpsReadWriteText
         Dim LastBackslashLocation As Int32 = -1
 
         For i = 0 To flname.Length - 1
-            If flname.Substring(i, 1) = "\" Then LastBackslashLocation = i
+            If flname.Substring(i, 1) Like "[\/]" Then LastBackslashLocation = i
         Next
 
         GetFileName = flname.Substring(LastBackslashLocation + 1)
@@ -408,7 +408,7 @@ Public Class FileOpsReadWriteText
         Dim LastBackslashLocation As Int32 = -1
 
         For i = 0 To flname.Length - 1
-            If flname.Substring(i, 1) = "\" Then LastBackslashLocation = i
+            If flname.Substring(i, 1) Like "[\/]" Then LastBackslashLocation = i
         Next
 
         GetExtension = flname.Substring(LastBackslashLocation + 1)

@@ -8,7 +8,8 @@ Imports System.IO
 Public Class IncidentFileTests
     Implements IDisposable
 
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath, "sartcards-incident-" & Guid.NewGuid.ToString("N"))
+    ' A dot in the folder's name, as the incident files' own names have.
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath, "sartcards.incident-" & Guid.NewGuid.ToString("N"))
 
     Public Sub New()
         Directory.CreateDirectory(Folder)
