@@ -904,7 +904,14 @@ Public Class FileOperations
         End If
         Try
             ' shell32 is not to be had everywhere (Mono): the Framework's own call recycles the file.
-            FileIO.FileSystem.DeleteFile(sPath, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+            ' Where it has no recycle bin (Unix) the file is set aside in the desktop's trash.
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                Dim trash As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Trash", "files")
+                Directory.CreateDirectory(trash)
+                File.Move(sPath, Path.Combine(trash, Path.GetFileName(sPath) & "." & Now.ToString("yyyyMMddHHmmssfff")))
+            Else
+                FileIO.FileSystem.DeleteFile(sPath, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+            End If
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

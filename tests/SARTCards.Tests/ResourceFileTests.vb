@@ -153,6 +153,11 @@ Public Class ResourceFileTests
                        End Sub)
         Assert.Equal({Line("Baker", rest:="|||||||Night||True|")}, IO.File.ReadAllLines(file))
         Assert.Equal(1, count)
+        ' The file as it was before the edit, and before the delete, is set aside in the trash.
+        Dim trash = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Trash", "files")
+        Dim aside = Directory.GetFiles(trash, Path.GetFileName(file) & ".*")
+        Assert.Equal(2, aside.Length)
+        Array.ForEach(aside, AddressOf IO.File.Delete)
         Assert.Empty(Ui.Unexpected)
     End Sub
 
