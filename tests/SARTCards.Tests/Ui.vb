@@ -37,23 +37,29 @@ Public Module Ui
         Expect(GetType(frmSplash).Name, "Continue")
         Expect(GetType(frmNumberOfTCards).Name, "Accept")
         Dim shown As New ManualResetEvent(False)
+        Dim failure As Exception = Nothing
         Dim t As New Thread(Sub()
-                                Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US", False)
-                                Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
-                                AddHandler timer.Tick, AddressOf Answer
-                                timer.Start()
-                                ' As StartModule.Main does, but with the program's folder where the build puts it:
-                                ' the test host runs from a folder of its own.
-                                ApplicationFolder = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c) & "\"
-                                FolderSaveName = ApplicationFolder
-                                Dim form As New frmSARTCards()
-                                AddHandler form.Shown, Sub() shown.Set()
-                                Application.Run(form)
+                                Try
+                                    Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US", False)
+                                    Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
+                                    AddHandler timer.Tick, AddressOf Answer
+                                    timer.Start()
+                                    ' As StartModule.Main does, but with the program's folder where the build puts it:
+                                    ' the test host runs from a folder of its own.
+                                    ApplicationFolder = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c) & "\"
+                                    FolderSaveName = ApplicationFolder
+                                    Dim form As New frmSARTCards()
+                                    AddHandler form.Shown, Sub() shown.Set()
+                                    Application.Run(form)
+                                Catch ex As Exception
+                                    failure = ex
+                                    shown.Set()
+                                End Try
                             End Sub)
         t.SetApartmentState(ApartmentState.STA)
         t.IsBackground = True
         t.Start()
-        If Not shown.WaitOne(60000) Then Throw New Exception("The program did not start: " & String.Join("; ", Seen))
+        If Not shown.WaitOne(60000) OrElse failure IsNot Nothing Then Throw New Exception("The program did not start: " & String.Join("; ", Seen), failure)
     End Sub
 
     ''' <summary>
