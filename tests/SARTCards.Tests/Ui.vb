@@ -59,7 +59,9 @@ Public Module Ui
         t.SetApartmentState(ApartmentState.STA)
         t.IsBackground = True
         t.Start()
-        If Not shown.WaitOne(60000) OrElse failure IsNot Nothing Then Throw New Exception("The program did not start: " & String.Join("; ", Seen), failure)
+        If Not shown.WaitOne(60000) OrElse failure IsNot Nothing Then
+            Throw New Exception("The program did not start: " & String.Join("; ", Seen) & " open: " & String.Join("; ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.GetType.Name & " " & f.Text)), failure)
+        End If
     End Sub
 
     ''' <summary>
