@@ -33,6 +33,9 @@ Public Module Ui
             mStarted = True
         End SyncLock
         Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US", False)
+        ' Mono's file dialogs open in the folder used last, or on the desktop when that folder is
+        ' gone (an earlier run's test folder): the desktop must be there.
+        IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
         Expect("Windows XP", "OK")
         Expect(GetType(frmSplash).Name, "Continue")
         Expect(GetType(frmNumberOfTCards).Name, "Accept")
