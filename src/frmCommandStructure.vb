@@ -241,6 +241,7 @@ notflip:    Sb(index) = TmpChar
                 CommandLabels(row, column).ICSLabel.Location = New System.Drawing.Point(8 + left + column * Width, top)
                 AddHandler CommandLabels(row, column).ICSLabel.MouseDown, AddressOf lblLabelMouseDown
                 AddHandler CommandLabels(row, column).ICSLabel.DoubleClick, AddressOf lblLabelDoubleClick
+                AddHandler CommandLabels(row, column).ICSLabel.MouseHover, AddressOf Label_MouseHover
 
                 tt.SetToolTip(CommandLabels(row, column).ICSLabel, "Right-click for various options." & vbNewLine & "Double-click on a T-Card to assign a resource.")
             Next column

@@ -296,6 +296,7 @@ Public Class frmEditTeam
         ' and stripped again wherever the name is shown for editing.
         myperson(mResourceNumber).Name = txtTeamName.Text + " (" + CType(myperson(mResourceNumber).CrewMembers.Count, String) + ")"
         myperson(mResourceNumber).Agency = cboList.Text.Trim()
+        myperson(mResourceNumber).SkillsEquipment = txtSkillsEquipment.Text
         ' Line breaks in comments are stored as ~, which is why a ~ typed into the comment is
         ' refused before saving.
         myperson(mResourceNumber).Comments = ReplaceCRLFWithTwiddle(txtComments.Text.Trim())

@@ -157,10 +157,17 @@ Public Class BoardTests
         EditOrRemove("Alpha (2)", "rdoEdit", 2)
         Ui.Expect(GetType(frmEditTeam).Name, Sub(f)
                                                  Ui.Field(f, "txtTeamName").Text = "Charlie"
+                                                 Ui.Field(f, "txtSkillsEquipment").Text = "GPS, Hoist"
+                                                 Ui.Click(f, "Previously Used")
                                                  Ui.Click(f, "Accept")
                                              End Sub)
+        Ui.Expect(GetType(frmUsedSkillsAndQuals).Name, Sub(u)
+                                                           CType(Ui.Field(u, "lvwAlreadyUsed"), ListView).FindItemWithText("K9 Trailing").Checked = True
+                                                           Ui.Click(u, "Accept")
+                                                       End Sub)
         Ui.Run(Sub() DoubleClick(CardOf("Alpha (2)")))
         Assert.Equal("Charlie (2)", CardOf("Charlie (2)").Text)
+        Assert.Equal("GPS, Hoist, K9 Trailing", myperson(Index("Charlie (2)")).SkillsEquipment)
         Assert.Contains("Aircraft team Alpha (2) renamed Charlie (2)", LastLog)
 
         EditOrRemove("Charlie (2)", "rdoRemove", 0)

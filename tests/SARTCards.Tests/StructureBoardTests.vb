@@ -133,6 +133,9 @@ Public Class StructureBoardTests
                                                  End Sub)
         Ui.Run(Sub() Ui.Call(ic, "OnDoubleClick", EventArgs.Empty))
         Assert.Equal("Incident Commander (Norder, Laurie)", ic.Text)
+        ' Resting the mouse on an assigned position shows its resource.
+        Ui.Run(Sub() Ui.Call(ic, "OnMouseHover", EventArgs.Empty))
+        Assert.StartsWith("Laurie Norder" & vbCrLf & "ID: ", frmCommandStructure.tt.GetToolTip(ic))
         Ui.Run(Sub()
                    Press(ic, MouseButtons.Left)
                    Press(moved, MouseButtons.Left)
