@@ -756,7 +756,10 @@ notflip:    Sb(index) = TmpChar
             filename = myFileDialog.FileName
         End If
         ' Processes pending paint messages, so the area under the closed dialog is redrawn before
-        ' the form is captured.
+        ' the form is captured. The first DoEvents sends the close to the display (Mono under X),
+        ' and the pause lets the display expose that area again.
+        Application.DoEvents()
+        Threading.Thread.Sleep(200)
         Application.DoEvents()
 
         PrintForm.GetFormImage(Me)

@@ -857,7 +857,10 @@ Public Class frmNonCommandStructure
         If myDialogResult = 1 Then
             Dim strName As String = saveDialog.FileName
             ' Processes pending paint messages so the area the dialog covered is redrawn before
-            ' the form is captured.
+            ' the form is captured. The first DoEvents sends the close to the display (Mono under
+            ' X), and the pause lets the display expose that area again.
+            Application.DoEvents()
+            Threading.Thread.Sleep(200)
             Application.DoEvents()
             PrintForm.GetFormImage(Me)
             Cursor.Current = Cursors.WaitCursor
