@@ -41,6 +41,9 @@ Public Class FileOperations
     Public Shared Function GetOneNumber(ByVal filename As String) As Integer
         Dim FullFileName As String = CombinePathAndBaseFileName(Globals.ApplicationFolder, filename)
         Dim mytext As String = ReadTextFile(FullFileName)
+        If mytext Is Nothing Then
+            Return 0
+        End If
         Return CountCRLF(mytext)
     End Function
     ''' <summary>
@@ -267,7 +270,7 @@ Public Class FileOperations
         End Try
     End Function
     Public Shared Function IdentifyDrive(ByVal strMyDrive As String) As FileOperations.DriveType
-        If strMyDrive.IndexOf("\") = 0 Then
+        If strMyDrive.IndexOf("\") = -1 Then
             strMyDrive = strMyDrive + ":\"
         End If
 
@@ -280,6 +283,7 @@ Public Class FileOperations
                 Return FileOperations.DriveType.Fixed
             Case 4
                 MessageBox.Show("Drive type: Remote")
+                Return FileOperations.DriveType.Remote
             Case 5
                 Return FileOperations.DriveType.CdRom
             Case 6
@@ -530,7 +534,9 @@ Public Class FileOperations
 
         ' GetTempFileName creates a zero-byte file in the user's temp folder. Only its name is
         ' reused here, so the probe name is unlikely to clash with an existing file.
-        tempname = IO.Path.GetFileName(IO.Path.GetTempFileName)
+        Dim tempfull As String = IO.Path.GetTempFileName
+        tempname = IO.Path.GetFileName(tempfull)
+        DeleteFile(tempfull)
         FullFileName = CurrentPath
         FullFileName = CombinePathAndBaseFileName(CurrentPath, tempname)
 
