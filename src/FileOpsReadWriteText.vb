@@ -293,6 +293,7 @@ Public Class FileOpsReadWriteText
             _SaveFileDialog.DefaultExt = _FileExtension
             _SaveFileDialog.Filter = _TypeOfFile & " Files (*." & _FileExtension & ")|*." & _FileExtension
             _SaveFileDialog.FilterIndex = 1
+            _SaveFileDialog.OverwritePrompt = True
 
             If _SaveFileDialog.ShowDialog <> DialogResult.OK Then Return False
 
@@ -329,8 +330,8 @@ Public Class FileOpsReadWriteText
             _SaveFileDialog.Filter = _TypeOfFile & " Files (*." & _FileExtension & ")|*." & _FileExtension
             _SaveFileDialog.FilterIndex = 1
 
-            ' Text is appended, so no overwrite warning is needed; the setting stays off for later
-            ' saves on this instance.
+            ' Text is appended, so no overwrite warning is needed; FileSaveText turns it back on
+            ' for its own saves.
             _SaveFileDialog.OverwritePrompt = False
 
             If _SaveFileDialog.ShowDialog <> DialogResult.OK Then Return False
@@ -366,7 +367,7 @@ Public Class FileOpsReadWriteText
         _SaveFileDialog.Filter = _TypeOfFile & " Files (*." & _FileExtension & ")|*." & _FileExtension
         _SaveFileDialog.FilterIndex = 1
 
-        _SaveFileDialog.ShowDialog()
+        If _SaveFileDialog.ShowDialog() <> DialogResult.OK Then Return False
 
         If _SaveFileDialog.FileName.Length = 0 Then Return False
         ' FileName is the full path here.
