@@ -29,6 +29,8 @@ Public Class FreeDiskSpace
             End If
         Next
 
+        Throw New IOException("Drive not found or not ready: " & driveletter)
+
     End Function
  
 End Class
