@@ -81,7 +81,7 @@ Public Class StringManipulation
         Dim twodash As New Regex("[0-9]*[-][0-9]*[-][0-9]*")
 
         Dim decimalpeaks As String = "^([-]|[.]|[-.]|[0-9])[0-9]*[.]*[0-9]+$"
-        Dim wholenumber As String = "^([-]|[0-9])[0-9]*$"
+        Dim wholenumber As String = "^[-]?[0-9]+$"
 
         goodnumber = New Regex("(" & decimalpeaks & ")|(" & wholenumber & ")")
 
