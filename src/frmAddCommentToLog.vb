@@ -27,7 +27,7 @@ Public Class frmAddCommentToLog
 
         ' ShowHelp takes a parent control, so a separate form with its control created is passed
         ' rather than this dialog.
-        Dim fakeform As New Form
+        Dim fakeform As Form = Globals.Form
         fakeform.CreateControl()
         Help.ShowHelp(fakeform, Globals.ApplicationFolder & Globals.HelpFileName, "mnuAddCommentToLog.htm")
 
