@@ -43,7 +43,7 @@ End Sub
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        Dim HelpControl As New Form
+        Dim HelpControl As Form = Globals.Form
 
         HelpControl.CreateControl()
         Help.ShowHelp(HelpControl, ApplicationFolder & HelpFileName, _
