@@ -238,6 +238,7 @@ Public Class frmCreateTeam
             txtRadioFrequencyTransmit.Text = Dialog.ReturnTransmit
             txtTone.Text = Dialog.ReturnTone
         End If
+        Dialog.Dispose()
     End Sub
 
     Private Sub btnSkills_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSkills.Click
@@ -249,6 +250,7 @@ Public Class frmCreateTeam
         ' New skills are added to the existing text rather than replacing it.
         If ReturnString.Length > 0 Then txtSkillsEquipment.Text _
         = MakeString.AddToTextBox(txtSkillsEquipment.Text.Trim, ReturnString)
+        Dialog.Dispose()
     End Sub
 
 End Class
