@@ -181,6 +181,7 @@ Public Class frmDatabaseView
             lvwDatabase.SelectedItems(0).SubItems(13).Text = mypersonDatabase(da).Tone
             lvwDatabase.SelectedItems(0).SubItems(14).Text = mypersonDatabase(da).Comments
             lvwDatabase.SelectedItems(0).SubItems(15).Text = mypersonDatabase(da).IDResource
+            ShowAllResources()
             UpdateAfterDeletingOrEditing()
         End If
 
@@ -210,9 +211,13 @@ Public Class frmDatabaseView
             End If
         Next
         If MsgBox("Confirm delete:" & ControlChars.CrLf & show, MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-            ' Only the list row is removed here. The resource file and mypersonDatabase are then
-            ' rebuilt from the rows currently in the list, so the list is what gets saved.
-            lvwDatabase.Items.Remove(lvwDatabase.SelectedItems(0))
+            ' The list is refilled with every resource and only the matching row is removed. The
+            ' resource file and mypersonDatabase are then rebuilt from the rows in the list.
+            Dim da As Integer = FindDatabaseNumber(lvwDatabase.SelectedItems(0).SubItems(1).Text, lvwDatabase.SelectedItems(0).SubItems(2).Text, lvwDatabase.SelectedItems(0).SubItems(3).Text)
+            ShowAllResources()
+            For Each lvi As ListViewItem In lvwDatabase.Items
+                If lvi.Text = da.ToString Then lvwDatabase.Items.Remove(lvi) : Exit For
+            Next
             UpdateAfterDeletingOrEditing()
         End If
         ShowMenus()
@@ -465,12 +470,17 @@ Public Class frmDatabaseView
         Dim rcRegex As System.Text.RegularExpressions.Regex
         Dim pattern As String
         Dim found As Boolean = False
-        If str Is Nothing Or str.Length = 0 Then Exit Sub
+        If str Is Nothing OrElse str.Length = 0 Then Exit Sub
 
         pattern = str
         ' The user's text is used as a regular expression, so characters such as . ( or * act as
-        ' regex syntax. Constructing the Regex throws on an invalid pattern.
-        rcRegex = New System.Text.RegularExpressions.Regex(pattern)
+        ' regex syntax. An invalid pattern is reported and the search stops.
+        Try
+            rcRegex = New System.Text.RegularExpressions.Regex(pattern)
+        Catch ex As ArgumentException
+            MsgBox("'" & str & "' is not a valid search", MsgBoxStyle.OKOnly + MsgBoxStyle.Information, Title)
+            Exit Sub
+        End Try
         Dim lvi As ListViewItem
         Dim temp As String
         ' A copy of the rows is walked, because rows are removed on the way.
@@ -502,7 +512,12 @@ Public Class frmDatabaseView
         Dim found As Boolean = False
 
         pattern = str
-        rcRegex = New System.Text.RegularExpressions.Regex(pattern)
+        Try
+            rcRegex = New System.Text.RegularExpressions.Regex(pattern)
+        Catch ex As ArgumentException
+            MsgBox("'" & str & "' is not a valid search", MsgBoxStyle.OKOnly + MsgBoxStyle.Information, Title)
+            Exit Sub
+        End Try
         Dim lvi As ListViewItem
         Dim temp As String
         For Each lvi In New ArrayList(lvwDatabase.Items)
@@ -516,7 +531,6 @@ Public Class frmDatabaseView
                 found = True
             Else
                 lvwDatabase.Items.Remove(lvi)
-                found = True
             End If
         Next
         If found = False Then
@@ -717,14 +731,14 @@ Public Class frmDatabaseView
         strarray(6) = """" & li.SubItems(6).Text & """"
         ' A phone value made only of digits is reformatted by digit groups. 5551234567 becomes
         ' "555 123 4567". 1234567 gives " 123 4567", and Trim removes the leading space left by
-        ' the empty first group.
-        If li.SubItems(9).Text.Length > 0 AndAlso TestInput.IsWholeNumber(li.SubItems(9).Text) = True Then
+        ' the empty first group. A value with a leading zero is kept as it is, zero included.
+        If li.SubItems(9).Text.Length > 0 AndAlso TestInput.IsWholeNumber(li.SubItems(9).Text) = True AndAlso Not li.SubItems(9).Text.StartsWith("0") Then
             mobilefix = CLng(li.SubItems(9).Text).ToString("###### ### ####").Trim
         Else
             mobilefix = li.SubItems(9).Text
         End If
         strarray(7) = """" & mobilefix & """"
-        If li.SubItems(8).Text.Length > 0 AndAlso TestInput.IsWholeNumber(li.SubItems(8).Text) = True Then
+        If li.SubItems(8).Text.Length > 0 AndAlso TestInput.IsWholeNumber(li.SubItems(8).Text) = True AndAlso Not li.SubItems(8).Text.StartsWith("0") Then
             phonefix = CLng(li.SubItems(8).Text).ToString("###### ### ####").Trim
         Else
             phonefix = li.SubItems(8).Text
