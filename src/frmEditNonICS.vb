@@ -222,22 +222,22 @@ Public Class frmEditNonICS
         ' value. This mirrors the layout that FillNonICSBox reads.
         Dim str(lboNonICS.Items.Count - 1 + 1) As String
 
-        'set the global file name and color to the new file
-        'names 
-        NonICSColorsKnownColor = mNonICSColorsKnownColor
-        ' The globals are set before the loop because the last slot of str is written from
-        ' NonICSColorsKnownColor.
-        NonICSColors = mNonICSColors
+        ' The last slot of str is written from the pending colour.
 
         i = 0
         For Each items In lboNonICS.Items
             str(i) = frmCommandStructure.Crypt(CStr(items))
             i += 1
         Next
-        str(i) = frmCommandStructure.Crypt(CStr(NonICSColorsKnownColor))
+        str(i) = frmCommandStructure.Crypt(CStr(mNonICSColorsKnownColor))
         i += 1
 
         If Not FileOperations.SaveEditedNonICSFile(NonICS, str) Then Exit Sub
+
+        'set the global file name and color to the new file
+        'names 
+        NonICSColorsKnownColor = mNonICSColorsKnownColor
+        NonICSColors = mNonICSColors
 
         Removed = False
         Edited = False
