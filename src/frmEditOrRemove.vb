@@ -93,7 +93,7 @@ Public Class frmEditOrRemove
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        Dim F As New Form
+        Dim F As Form = Globals.Form
         F.CreateControl()
         System.Windows.Forms.Help.ShowHelp(F, ApplicationFolder & HelpFileName, "editorremove.htm")
     End Sub
