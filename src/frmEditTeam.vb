@@ -215,7 +215,7 @@ Public Class frmEditTeam
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
         ' ShowHelp needs a parent control, so a hidden form gets its control created just for
         ' that.
-        Dim hlpform As Form = New Form
+        Dim hlpform As Form = Globals.Form
         hlpform.CreateControl()
         System.Windows.Forms.Help.ShowHelp(hlpform, ApplicationFolder + HelpFileName, "editteam.htm")
 
@@ -395,7 +395,7 @@ Public Class frmEditTeam
                     ' A member who already has comments gets only what RemoveString leaves of the
                     ' team's stored comments once the original text is taken out. A member with no
                     ' comments gets the whole team comment below.
-                    sdate = RemoveString(myperson(mResourceNumber).Comments, mOriginalComments)
+                    sdate = RemoveString(myperson(mResourceNumber).Comments, System.Text.RegularExpressions.Regex.Escape(ReplaceCRLFWithTwiddle(mOriginalComments)))
                     myperson(nPerson).Comments &= sdate
                 Else
                     myperson(nPerson).Comments = myperson(mResourceNumber).Comments
