@@ -26,10 +26,11 @@ Public Class frmLog
     End Sub
 
     Private Sub PrintListView(ByVal strtext As String)
-        Dim frmprint As New frmSelectPrinter
-        frmprint.Icon = Me.Icon
-        ' Cancelling the printer selection prints nothing.
-        If frmprint.ShowDialog <> DialogResult.OK Then Exit Sub
+        Using frmprint As New frmSelectPrinter
+            frmprint.Icon = Me.Icon
+            ' Cancelling the printer selection prints nothing.
+            If frmprint.ShowDialog <> DialogResult.OK Then Exit Sub
+        End Using
         PrintListViewNow(strtext, True)
     End Sub
     Public Shared Sub PrintListViewNow(ByVal strtext As String, ByVal Landscape As Boolean)
@@ -37,13 +38,13 @@ Public Class frmLog
         Try
             newPrintDocument = New TextPrint(strtext)
             newPrintDocument.DefaultPageSettings.Landscape = Landscape
+            newPrintDocument.PrinterSettings.PrinterName = SelectedPrinter
             ' The duplex question is only asked when the printer reports duplex support.
             If newPrintDocument.PrinterSettings.CanDuplex = True Then
                 If MsgBox("Use duplex printing?", MsgBoxStyle.YesNo, Title) = MsgBoxResult.Yes Then
                     newPrintDocument.PrinterSettings.Duplex = Duplex.Horizontal
                 End If
             End If
-            newPrintDocument.PrinterSettings.PrinterName = SelectedPrinter
             newPrintDocument.Font = New Font("courier new", 9)
             newPrintDocument.Print()
         Catch ex As Exception
@@ -91,7 +92,7 @@ Public Class frmLog
             savefile = fs.FileNameAndPath
             MsgBox(savefile & " saved", MsgBoxStyle.Information, Title)
         Else
-            MsgBox("Unable to save " & savefile, MsgBoxStyle.Information, Title)
+            MsgBox("Unable to save " & SaveFileDialog1.FileName, MsgBoxStyle.Information, Title)
         End If
     End Sub
 
