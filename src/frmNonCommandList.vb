@@ -128,8 +128,8 @@ Public Class frmNonCommandList
     End Property
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        ' ShowHelp is given a new form with its handle created as the parent, not this dialog.
-        Dim foo As New Form
+        ' ShowHelp is given the shared form with its handle created as the parent, not this dialog.
+        Dim foo As Form = Globals.Form
         foo.CreateControl()
         Help.ShowHelp(foo, ApplicationFolder & HelpFileName, "NonCommandstructure.htm")
     End Sub
