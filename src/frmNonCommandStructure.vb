@@ -1635,6 +1635,7 @@ Public Class frmNonCommandStructure
 
         'Strip off any empty strings on the end of the array.
         ReDim Preserve strNonICSSplitText(strNonICSSplitText.Length - 2)
+        If strNonICSSplitText.Length = 0 Then Exit Sub
 
         ' Stops one short so the colour line is not copied as a title. NonICSTitles is not resized
         ' here, and entries past the file's titles keep their old values.
