@@ -216,8 +216,8 @@ Partial Public Class frmReportAll
 
         ' Each field is wrapped in double quotes, so commas inside names or agencies stay in one
         ' field.
-        sArray(0) = ControlChars.Quote & li.SubItems(1).Text & ControlChars.Quote
-        sArray(1) = ControlChars.Quote & li.SubItems(2).Text & ControlChars.Quote
+        sArray(0) = ControlChars.Quote & li.SubItems(1).Text.Replace("""", """""") & ControlChars.Quote
+        sArray(1) = ControlChars.Quote & li.SubItems(2).Text.Replace("""", """""") & ControlChars.Quote
         sArray(2) = ControlChars.Quote & li.SubItems(3).Text & ControlChars.Quote
         sArray(3) = ControlChars.Quote & li.SubItems(4).Text & ControlChars.Quote
         sArray(4) = ControlChars.Quote & li.SubItems(5).Text & ControlChars.Quote
