@@ -208,8 +208,8 @@ Public Class frmReportHours
         Dim strSeparator As String
         Dim myArray(7) As String
         strSeparator = ","
-        myArray(0) = ControlChars.Quote + li.SubItems(1).Text + ControlChars.Quote
-        myArray(1) = ControlChars.Quote + li.SubItems(2).Text + ControlChars.Quote
+        myArray(0) = ControlChars.Quote + li.SubItems(1).Text.Replace("""", """""") + ControlChars.Quote
+        myArray(1) = ControlChars.Quote + li.SubItems(2).Text.Replace("""", """""") + ControlChars.Quote
         myArray(2) = ControlChars.Quote + li.SubItems(3).Text + ControlChars.Quote
         myArray(3) = ControlChars.Quote + li.SubItems(4).Text + ControlChars.Quote
         myArray(4) = ControlChars.Quote + li.SubItems(5).Text + ControlChars.Quote
