@@ -49,7 +49,12 @@ Partial Public Class frmSARTCards
         ' The search text is lowercased along with each card's text, so matching ignores case. It
         ' is used as a regular expression, so characters such as "." or "(" keep their regex
         ' meaning.
-        person = New System.Text.RegularExpressions.Regex(p)
+        Try
+            person = New System.Text.RegularExpressions.Regex(p)
+        Catch ex As ArgumentException
+            MsgBox(str & " is not a valid search pattern", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, Title)
+            Exit Sub
+        End Try
         For resnum = 0 To Myperson.Length - 1 ' look at every person and see if there's a match.
             s = MakeResourceStringFromtcard(resnum).tolower
             match = System.Text.RegularExpressions.Regex.Match(s, p)
@@ -99,15 +104,17 @@ Partial Public Class frmSARTCards
             Dim path As String
             Dim path_current As String
             path = WC3EXEFilePath
+            path_current = System.IO.Directory.GetCurrentDirectory()
             Try
                 ' The working directory is switched to the tool's folder so the tool starts there.
                 ' It is then put back so this program's relative paths still resolve. Any failure
-                ' is ignored without a message.
-                path_current = System.IO.Directory.GetCurrentDirectory()
+                ' is reported in a message.
                 System.IO.Directory.SetCurrentDirectory(WC3EXEFolder)
                 System.Diagnostics.Process.Start(path)
-                System.IO.Directory.SetCurrentDirectory(path_current)
             Catch exception As Exception
+                MsgBox("Unable to open Win C.A.S.I.E. III", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, Title)
+            Finally
+                System.IO.Directory.SetCurrentDirectory(path_current)
             End Try
         End If
     End Sub
@@ -477,12 +484,14 @@ Partial Public Class frmSARTCards
             Dim path As String
             Dim path_current As String
             path = ClueManagerEXEFilePath
+            path_current = System.IO.Directory.GetCurrentDirectory()
             Try
-                path_current = System.IO.Directory.GetCurrentDirectory()
                 System.IO.Directory.SetCurrentDirectory(ClueManagerEXEFolder)
                 System.Diagnostics.Process.Start(path)
-                System.IO.Directory.SetCurrentDirectory(path_current)
             Catch exception As Exception
+                MsgBox("Unable to open Clue Manager", MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, Title)
+            Finally
+                System.IO.Directory.SetCurrentDirectory(path_current)
             End Try
         End If
     End Sub
@@ -665,6 +674,7 @@ Partial Public Class frmSARTCards
         If RegistryKey1 Is Nothing Then
             Return False
         End If
+        RegistryKey1.Close()
         Return True
     End Function
 
@@ -773,8 +783,12 @@ Friend Class ResourceComparer
         Dim s2 As String
 
         ' Cards sort by kind of resource first, then by surname and first name within each kind.
-        s1 = CType(x, Person).KindOfResource.ToLower & CType(x, Person).Name.ToLower & CType(x, Person).FirstName.ToLower
-        s2 = CType(y, Person).KindOfResource.ToLower & CType(y, Person).Name.ToLower & CType(y, Person).FirstName.ToLower
+        s1 = CType(x, Person).KindOfResource.ToLower
+        s2 = CType(y, Person).KindOfResource.ToLower
+        If s1 = s2 Then
+            s1 = CType(x, Person).Name.ToLower & CType(x, Person).FirstName.ToLower
+            s2 = CType(y, Person).Name.ToLower & CType(y, Person).FirstName.ToLower
+        End If
         If s1 > s2 Then
             Return 1
         ElseIf s1 < s2 Then
@@ -794,8 +808,12 @@ Friend Class AgencyComparer
 
         ' Keys are joined with no separator. Name "Ab" with FirstName "C" and Name "A" with
         ' FirstName "Bc" both give "abc" and compare equal.
-        s1 = CType(x, Person).Agency.ToLower & CType(x, Person).Name.ToLower & CType(x, Person).FirstName.ToLower
-        s2 = CType(y, Person).Agency.ToLower & CType(y, Person).Name.ToLower & CType(y, Person).FirstName.ToLower
+        s1 = CType(x, Person).Agency.ToLower
+        s2 = CType(y, Person).Agency.ToLower
+        If s1 = s2 Then
+            s1 = CType(x, Person).Name.ToLower & CType(x, Person).FirstName.ToLower
+            s2 = CType(y, Person).Name.ToLower & CType(y, Person).FirstName.ToLower
+        End If
         If s1 > s2 Then
             Return 1
         ElseIf s1 < s2 Then
