@@ -24,7 +24,7 @@ Public Class frmSavePatialStatus
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        Dim frm As New Form
+        Dim frm As Form = Globals.Form
 
         ' ShowHelp needs an owner control, so a handle is forced on this hidden form.
         frm.CreateControl()
