@@ -71,9 +71,14 @@ Public Class frmSearch
         ' Both the pattern and each field are lowercased, so matching ignores case.
         CleanUpAndListIt = txtSearch.Text.ToLower
 
-        ' The text is a regular expression, so "." or "*" act as pattern syntax, and "(" throws
-        ' here.
-        SearchPoint = New Regex(CleanUpAndListIt)
+        ' The text is a regular expression, so "." or "*" act as pattern syntax, and an invalid
+        ' one such as "(" is reported.
+        Try
+            SearchPoint = New Regex(CleanUpAndListIt)
+        Catch ex As ArgumentException
+            MsgBox("'" + txtSearch.Text & "' is not a valid search")
+            Exit Sub
+        End Try
 
         Dim OurName As String = Nothing, FormatedName As String
         ' Only the index of each match is collected, not the record itself.
@@ -104,6 +109,7 @@ Public Class frmSearch
 
         testform.Icon = Me.Icon
         testform.ShowDialog()
+        testform.Dispose()
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
