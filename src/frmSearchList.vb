@@ -243,6 +243,7 @@ Public Class frmSearchList
             Dim frmSearchResults As New frmSearchResults(cboList.Text, WhereToSearch, objArrayList)
             frmSearchResults.Icon = Me.Icon
             frmSearchResults.ShowDialog()
+            frmSearchResults.Dispose()
         End If
     End Sub
     Private Sub btnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnHelp.Click
