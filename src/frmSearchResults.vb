@@ -157,16 +157,33 @@ Public Class frmSearchResults
         ' mapped to the resource number used to index Globals.myperson.
         Dim ResourceNumber As Integer = MakeString.GetResourceNumber(CType(Me.lvwResults.SelectedItems(0).SubItems(0).Text, Integer))
         frmSARTCards.EditResource(ResourceNumber)
-        ' Refreshes the row in place after editing. Sub-item 7 is always refilled with the status,
-        ' whatever mode filled it at load.
+        ' Refreshes the row in place after editing. Sub-item 7 is refilled the same way the
+        ' current mode filled it at load.
         Me.lvwResults.SelectedItems(0).SubItems(1).Text = MakeString.MakeNameAndID(ResourceNumber)
         Me.lvwResults.SelectedItems(0).SubItems(2).Text = Globals.myperson(ResourceNumber).TeamName
         Me.lvwResults.SelectedItems(0).SubItems(3).Text = Globals.myperson(ResourceNumber).Agency
         Me.lvwResults.SelectedItems(0).SubItems(4).Text = Globals.myperson(ResourceNumber).KindOfResource
         Me.lvwResults.SelectedItems(0).SubItems(5).Text = Globals.myperson(ResourceNumber).SkillsEquipment
         Me.lvwResults.SelectedItems(0).SubItems(6).Text = Globals.myperson(ResourceNumber).Qualifications
-        Me.lvwResults.SelectedItems(0).SubItems(7).Text = MakeString.GetStatus(ResourceNumber)
-        Me.lvwResults.SelectedItems(0).SubItems(8).Text = Globals.myperson(ResourceNumber).Comments
+        If EnRoute Then
+            Me.lvwResults.SelectedItems(0).SubItems(7).Text = MakeString.GetETA(ResourceNumber)
+        ElseIf mColumn = -1 Then
+            Me.lvwResults.SelectedItems(0).SubItems(7).Text = MakeString.GetStatus(ResourceNumber)
+        Else
+            Select Case mColumn
+                Case 1
+                    Me.lvwResults.SelectedItems(0).SubItems(7).Text = Globals.myperson(ResourceNumber).DateCheckIn.ToString(Globals.DateTimeFormat)
+                Case 2
+                    Me.lvwResults.SelectedItems(0).SubItems(7).Text = Globals.myperson(ResourceNumber).DateAssigned.ToString(Globals.DateTimeFormat)
+                Case 3
+                    Me.lvwResults.SelectedItems(0).SubItems(7).Text = Globals.myperson(ResourceNumber).DateAvailable.ToString(Globals.DateTimeFormat)
+                Case 4
+                    Me.lvwResults.SelectedItems(0).SubItems(7).Text = Globals.myperson(ResourceNumber).DateOutOfService.ToString(Globals.DateTimeFormat)
+                Case 5
+                    Me.lvwResults.SelectedItems(0).SubItems(7).Text = Globals.myperson(ResourceNumber).DateCheckOut.ToString(Globals.DateTimeFormat)
+            End Select
+        End If
+        Me.lvwResults.SelectedItems(0).SubItems(8).Text = MakeString.ReplaceCRLFWithTwiddle(Globals.myperson(ResourceNumber).Comments)
     End Sub
 
     Private Sub mnuSaveToCSVFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSaveToCSVFile.Click
@@ -233,14 +250,14 @@ Public Class frmSearchResults
         stmp = ","
 
         ' SubItems(1) to SubItems(8) map to sa(0) to sa(7), leaving out the ID.
-        sa(0) = """" & li.SubItems(1).Text & """"
-        sa(1) = """" & li.SubItems(2).Text & """"
-        sa(2) = """" & li.SubItems(3).Text & """"
-        sa(3) = """" & li.SubItems(4).Text & """"
-        sa(4) = """" & li.SubItems(5).Text & """"
-        sa(5) = """" & li.SubItems(6).Text & """"
-        sa(6) = """" & li.SubItems(7).Text & """"
-        sa(7) = """" & li.SubItems(8).Text & """"
+        sa(0) = """" & li.SubItems(1).Text.Replace("""", """""") & """"
+        sa(1) = """" & li.SubItems(2).Text.Replace("""", """""") & """"
+        sa(2) = """" & li.SubItems(3).Text.Replace("""", """""") & """"
+        sa(3) = """" & li.SubItems(4).Text.Replace("""", """""") & """"
+        sa(4) = """" & li.SubItems(5).Text.Replace("""", """""") & """"
+        sa(5) = """" & li.SubItems(6).Text.Replace("""", """""") & """"
+        sa(6) = """" & li.SubItems(7).Text.Replace("""", """""") & """"
+        sa(7) = """" & li.SubItems(8).Text.Replace("""", """""") & """"
 
         s = Join(sa, stmp)
         Return s
