@@ -59,8 +59,8 @@ Public Class frmSelectByAgency
         End If
 
         ' Escaped and lower-cased, so the selection matches literally and ignoring case; the match
-        ' is unanchored, so picking "fire" also picks "fire dept".
-        newname = Regex.Escape(cboList.Text.ToLower)
+        ' is anchored, so picking "fire" does not pick "fire dept".
+        newname = "^" & Regex.Escape(cboList.Text.ToLower) & "$"
         NewRegExp = New Regex(newname)
 
         ' Assumes NumberOfResources does not exceed myperson.Length.
