@@ -54,7 +54,7 @@ Public Class frmSelectPrinter
         Dim Matrix As MyMatrix
 
         Matrix = ComboBox1.SelectedItem
-        SelectedPrinter = Matrix.ToString
+        If Matrix Is Nothing Then SelectedPrinter = "" Else SelectedPrinter = Matrix.ToString
         If SelectedPrinter.Length = 0 Then
             NoSelectedPrinter = True
         Else
