@@ -40,6 +40,7 @@ Public Class frmUsedSkillsAndQuals
             ' alongside each person's qualifications.
             frmSelectQuals.ShowDialog()
             QualsToAdd = frmSelectQuals.StringToAdd
+            frmSelectQuals.Dispose()
             FillQualListView(QualsToAdd)
         End If
     End Sub
