@@ -11,7 +11,7 @@ Imports System.Runtime.InteropServices
 ''' </summary>
 Public Class mydebug
 Private Declare Function GetVersionAdv Lib "kernel32" _
-   Alias "GetVersion" (ByRef lpVersionInformation _
+   Alias "GetVersionExA" (ByRef lpVersionInformation _
    As OSVERSIONINFO) As Integer
 ''' <summary>
 ''' GetVersionEx fills the structure only if its dwOSVersionInfoSize field already holds the
@@ -258,12 +258,12 @@ Private Const SM_SERVERR2 As Integer = 89
             If res = 1 Then 'It is Win98 or less or ME
                 res = GetVersionAdv(vi)
                 svi = vbNewLine & "Version: " & vi.dwMajorVersion & "." & vi.dwMinorVersion & "." & vi.dwBuildNumber & vbNewLine & vi.szCSDVersion
-                Select Case Len(vi)
+                Select Case vi.dwMinorVersion
                     Case 0
                         Return "Windows 95" & svi
                     Case 10
                         Return "Windows 98" & svi
-                    Case 9
+                    Case 90
                         Return "Windows ME" & svi
                 End Select
             Else ' It is win2000 or higher (Win2k, Winxp or Win2003)
