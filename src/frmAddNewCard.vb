@@ -139,7 +139,7 @@ Public Class frmAddNewCard
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
 
-        Dim frm As New Form
+        Dim frm As Form = Globals.Form
 
         ' Create the form's control so that showhelp works.
         frm.CreateControl()

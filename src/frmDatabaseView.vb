@@ -125,9 +125,9 @@ Public Class frmDatabaseView
         Edit()
     End Sub
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        ' Help.ShowHelp needs a parent control. A new Form with its handle created serves as that
+        ' Help.ShowHelp needs a parent control. The shared Form with its handle created serves as that
         ' parent.
-        Dim frm As New Form
+        Dim frm As Form = Globals.Form
         frm.CreateControl()
         Help.ShowHelp(frm, ApplicationFolder & HelpFileName, "mnuResourceFile.htm")
     End Sub

@@ -173,8 +173,8 @@ Public Class frmEditSearcher
     Dim AlredySaved As Boolean = False
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        ' A throwaway form serves as the help owner; CreateControl gives it a window handle.
-        Dim myform As New Form()
+        ' The shared form serves as the help owner; CreateControl gives it a window handle.
+        Dim myform As Form = Globals.Form
         myform.CreateControl()
         Help.ShowHelp(myform, ApplicationFolder & HelpFileName, "editsearcher.htm")
     End Sub

@@ -49,7 +49,7 @@ Public Class frmFindInTCards
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        Dim MyForm As New Form
+        Dim MyForm As Form = Globals.Form
         MyForm.CreateControl()
         Help.ShowHelp(MyForm, ApplicationFolder & HelpFileName, "mnufind.htm")
     End Sub

@@ -98,7 +98,7 @@ Public Class frmLog
 
     Private Sub mnuHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuHelp.Click
         ' A new, unshown form serves as the parent for the help window.
-        Dim frmhelp As New Form
+        Dim frmhelp As Form = Globals.Form
         frmhelp.CreateControl()
         Help.ShowHelp(frmhelp, ApplicationFolder & HelpFileName, "log.htm")
     End Sub

@@ -9,7 +9,7 @@ Public Class frmOperationalPeriod
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
         'launch help to the right page on the format (setup-form variables)
-        Dim dlg As New System.Windows.Forms.Form
+        Dim dlg As System.Windows.Forms.Form = Globals.Form
         ' Hidden form whose handle parents the help window.
         dlg.CreateControl()
         System.Windows.Forms.Help.ShowHelp(dlg, Globals.ApplicationFolder & Globals.HelpFileName, "OP.htm")

@@ -48,7 +48,7 @@ Partial Public Class frmSARTCards
 	Private Sub mnuHelpTopics_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpTopics.Click
 		' The hidden form is the owner window for the help viewer. CreateControl gives it a
 		' handle first.
-		Dim frm As New Form
+		Dim frm As Form = Globals.Form
 		frm.CreateControl()
 		Help.ShowHelp(frm, ApplicationFolder & HelpFileName, "main.htm")
 
@@ -95,7 +95,7 @@ Partial Public Class frmSARTCards
 	End Sub
 
 	Private Sub mnuCredits_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCredits.Click
-		Dim frm As New Form
+		Dim frm As Form = Globals.Form
 		frm.CreateControl()
 		Help.ShowHelp(frm, ApplicationFolder & HelpFileName, "Credits.htm")
 

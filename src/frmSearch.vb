@@ -113,7 +113,7 @@ Public Class frmSearch
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        Dim frm As New Form
+        Dim frm As Form = Globals.Form
 
         frm.CreateControl()
         Help.ShowHelp(frm, ApplicationFolder & HelpFileName, "mnuFind.htm")

@@ -247,8 +247,8 @@ Public Class frmSearchList
         End If
     End Sub
     Private Sub btnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        ' Create a "controlless" form to provide a window handle for Help.ShowHelp.
-        Dim frmHelp As New Form
+        ' The shared "controlless" form provides a window handle for Help.ShowHelp.
+        Dim frmHelp As Form = Globals.Form
         frmHelp.CreateControl()
         ' The path is joined by plain concatenation, so ApplicationFolder must end with a path
         ' separator.

@@ -71,7 +71,7 @@ Public Class frmSearchLog
         Next
     End Sub
     Private Sub btnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        Dim frmHelp As New Form
+        Dim frmHelp As Form = Globals.Form
         frmHelp.CreateControl()
         Help.ShowHelp(frmHelp, ApplicationFolder + HelpFileName, "log.htm")
     End Sub

@@ -14,7 +14,7 @@ Public Class frmSelectQualifications
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        Dim tempForm As Form = New Form
+        Dim tempForm As Form = Globals.Form
         tempForm.CreateControl()
         Help.ShowHelp(tempForm, ApplicationFolder + HelpFileName, "mnuSelectQualifications.htm")
     End Sub

@@ -48,8 +48,8 @@ Public Class frmUsedRF
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        Dim HelpForm As New Form
-        ' CreateControl gives the throwaway form a window handle to act as the help window's
+        Dim HelpForm As Form = Globals.Form
+        ' CreateControl gives the shared form a window handle to act as the help window's
         ' parent.
         HelpForm.CreateControl()
         Help.ShowHelp(HelpForm, ApplicationFolder & HelpFileName, "usedRF.htm")

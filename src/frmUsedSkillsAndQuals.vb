@@ -56,8 +56,8 @@ Public Class frmUsedSkillsAndQuals
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        ' A new form with a created handle serves as the parent for the help window.
-        Dim Help As New Form
+        ' The shared form with a created handle serves as the parent for the help window.
+        Dim Help As Form = Globals.Form
         Help.CreateControl()
         System.Windows.Forms.Help.ShowHelp(CType(Help, Control), ApplicationFolder & HelpFileName, "used.htm")
     End Sub
