@@ -721,14 +721,14 @@ Public Class frmDatabaseView
         Dim mobilefix As String
         Dim comma As String = ","
         Dim strarray(14) As String
-        strarray(0) = """" & li.SubItems(1).Text & """"
+        strarray(0) = """" & li.SubItems(1).Text.Replace("""", """""") & """"
 
-        strarray(1) = """" & li.SubItems(2).Text & """"
-        strarray(2) = """" & li.SubItems(3).Text & """"
-        strarray(3) = """" & li.SubItems(7).Text & """"
-        strarray(4) = """" & li.SubItems(4).Text & """"
-        strarray(5) = """" & li.SubItems(5).Text & """"
-        strarray(6) = """" & li.SubItems(6).Text & """"
+        strarray(1) = """" & li.SubItems(2).Text.Replace("""", """""") & """"
+        strarray(2) = """" & li.SubItems(3).Text.Replace("""", """""") & """"
+        strarray(3) = """" & li.SubItems(7).Text.Replace("""", """""") & """"
+        strarray(4) = """" & li.SubItems(4).Text.Replace("""", """""") & """"
+        strarray(5) = """" & li.SubItems(5).Text.Replace("""", """""") & """"
+        strarray(6) = """" & li.SubItems(6).Text.Replace("""", """""") & """"
         ' A phone value made only of digits is reformatted by digit groups. 5551234567 becomes
         ' "555 123 4567". 1234567 gives " 123 4567", and Trim removes the leading space left by
         ' the empty first group. A value with a leading zero is kept as it is, zero included.
@@ -737,19 +737,19 @@ Public Class frmDatabaseView
         Else
             mobilefix = li.SubItems(9).Text
         End If
-        strarray(7) = """" & mobilefix & """"
+        strarray(7) = """" & mobilefix.Replace("""", """""") & """"
         If li.SubItems(8).Text.Length > 0 AndAlso TestInput.IsWholeNumber(li.SubItems(8).Text) = True AndAlso Not li.SubItems(8).Text.StartsWith("0") Then
             phonefix = CLng(li.SubItems(8).Text).ToString("###### ### ####").Trim
         Else
             phonefix = li.SubItems(8).Text
         End If
-        strarray(8) = """" & phonefix & """"
-        strarray(9) = """" & li.SubItems(10).Text & """"
-        strarray(10) = """" & li.SubItems(11).Text & """"
-        strarray(11) = """" & li.SubItems(12).Text & """"
-        strarray(12) = """" & li.SubItems(13).Text & """"
-        strarray(13) = """" & ReplaceCRLFWithTwiddle(li.SubItems(14).Text) & """"
-        strarray(14) = """" & li.SubItems(15).Text & """"
+        strarray(8) = """" & phonefix.Replace("""", """""") & """"
+        strarray(9) = """" & li.SubItems(10).Text.Replace("""", """""") & """"
+        strarray(10) = """" & li.SubItems(11).Text.Replace("""", """""") & """"
+        strarray(11) = """" & li.SubItems(12).Text.Replace("""", """""") & """"
+        strarray(12) = """" & li.SubItems(13).Text.Replace("""", """""") & """"
+        strarray(13) = """" & ReplaceCRLFWithTwiddle(li.SubItems(14).Text).Replace("""", """""") & """"
+        strarray(14) = """" & li.SubItems(15).Text.Replace("""", """""") & """"
         Dim strResource As String = String.Join(comma, strarray)
 
         Return strResource
@@ -896,21 +896,21 @@ Public Class frmDatabaseView
         Dim strResourceText As String
         Dim comma As String = ","
 
-        strResourceText = strResourceText & """" & li.SubItems(1).Text & """" & comma
-        strResourceText = strResourceText & """" & li.SubItems(2).Text & """" & comma
-        strResourceText = strResourceText & """" & li.SubItems(3).Text & """" & comma
-        strResourceText = strResourceText & """" & li.SubItems(4).Text & """" & comma
-        strResourceText = strResourceText & """" & li.SubItems(10).Text & """" & comma
-        strResourceText = strResourceText & """" & li.SubItems(11).Text & """" & comma
-        strResourceText = strResourceText & """" & li.SubItems(12).Text & """" & comma
-        strResourceText = strResourceText & """" & li.SubItems(13).Text & """" & comma
-        strResourceText = strResourceText & """" & li.SubItems(9).Text & """" & comma
-        strResourceText = strResourceText & """" & li.SubItems(5).Text & """" & comma
-        strResourceText = strResourceText & """" & li.SubItems(6).Text & """" & comma
-        strResourceText = strResourceText & """" & li.SubItems(14).Text & """" & comma
-        strResourceText = strResourceText & """" & li.SubItems(8).Text & """" & comma
-        strResourceText = strResourceText & """" & li.SubItems(7).Text & """" & comma
-        strResourceText = strResourceText & """" & li.SubItems(15).Text & """" & comma
+        strResourceText = strResourceText & """" & li.SubItems(1).Text.Replace("""", """""") & """" & comma
+        strResourceText = strResourceText & """" & li.SubItems(2).Text.Replace("""", """""") & """" & comma
+        strResourceText = strResourceText & """" & li.SubItems(3).Text.Replace("""", """""") & """" & comma
+        strResourceText = strResourceText & """" & li.SubItems(4).Text.Replace("""", """""") & """" & comma
+        strResourceText = strResourceText & """" & li.SubItems(10).Text.Replace("""", """""") & """" & comma
+        strResourceText = strResourceText & """" & li.SubItems(11).Text.Replace("""", """""") & """" & comma
+        strResourceText = strResourceText & """" & li.SubItems(12).Text.Replace("""", """""") & """" & comma
+        strResourceText = strResourceText & """" & li.SubItems(13).Text.Replace("""", """""") & """" & comma
+        strResourceText = strResourceText & """" & li.SubItems(9).Text.Replace("""", """""") & """" & comma
+        strResourceText = strResourceText & """" & li.SubItems(5).Text.Replace("""", """""") & """" & comma
+        strResourceText = strResourceText & """" & li.SubItems(6).Text.Replace("""", """""") & """" & comma
+        strResourceText = strResourceText & """" & li.SubItems(14).Text.Replace("""", """""") & """" & comma
+        strResourceText = strResourceText & """" & li.SubItems(8).Text.Replace("""", """""") & """" & comma
+        strResourceText = strResourceText & """" & li.SubItems(7).Text.Replace("""", """""") & """" & comma
+        strResourceText = strResourceText & """" & li.SubItems(15).Text.Replace("""", """""") & """" & comma
         Return strResourceText
 
     End Function
