@@ -366,6 +366,7 @@ Public Class frmAddNewCard
         If DummyStr.Length > 0 Then
             txtQualifications.Text = MakeString.AddToTextBox(txtQualifications.Text.Trim, DummyStr)
         End If
+        QCT.Dispose()
     End Sub
 
     Private Sub btnSkills_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSkills.Click
@@ -380,6 +381,7 @@ Public Class frmAddNewCard
         If DummyStr.Length > 0 Then
             txtSkillsEquipment.Text = MakeString.AddToTextBox(txtSkillsEquipment.Text.Trim, DummyStr)
         End If
+        SCT.Dispose()
 
     End Sub
 
@@ -399,6 +401,7 @@ Public Class frmAddNewCard
             txtRadioFrequencyTransmit.Text = SCT.ReturnTransmit
             txtTone.Text = SCT.ReturnTone
         End If
+        SCT.Dispose()
 
     End Sub
 

@@ -332,5 +332,6 @@ Public Class frmEditSearcher
             txtRadioFrequencyTransmit.Text = frmUsedRFGet.ReturnTransmit()
             txtTone.Text = frmUsedRFGet.ReturnTone()
         End If
+        frmUsedRFGet.Dispose()
     End Sub
 End Class

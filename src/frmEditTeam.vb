@@ -486,6 +486,7 @@ Public Class frmEditTeam
             txtRadioFrequencyTransmit.Text = frmrf.ReturnTransmit
             txtTone.Text = frmrf.ReturnTone
         End If
+        frmrf.Dispose()
     End Sub
 
     Private Sub btnSkills_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSkills.Click
@@ -498,6 +499,7 @@ Public Class frmEditTeam
         If sSandQ.Length > 0 Then
             txtSkillsEquipment.Text = AddToTextBox(txtSkillsEquipment.Text.Trim(), sSandQ)
         End If
+        frmusedsandq.Dispose()
 
     End Sub
 
