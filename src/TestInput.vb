@@ -360,7 +360,7 @@ Public Class TestInput
     Public Shared Function IsNumber(ByVal strNumber As String) As Boolean
 
         Dim pattern As String = "^([-]|[.]|[-.]|[0-9])[0-9]*[.]*[0-9]+$"
-        Dim pattern2 As String = "^([-]|[0-9])[0-9]*$"
+        Dim pattern2 As String = "^[-]?[0-9]+$"
         Dim pattern3 As String = "[0-9]*[.][0-9]*[.][0-9]*"
         Dim pattern4 As String = "[0-9]*[-][0-9]*[-][0-9]*"
         ' Rejects any character other than a digit, "." or "-". The next two patterns reject two
