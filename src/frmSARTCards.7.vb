@@ -317,6 +317,7 @@ Partial Public Class frmSARTCards
 
 
 		tempname = GetTempFilename()
+		DeleteFile(tempname)
 		tempname = RemoveExtension(tempname, "tmp")
 		' An empty string means no entry sits outside the Resource column, so clearing
 		' everything is enough.
