@@ -169,6 +169,16 @@ Public Class BoardTests
         Assert.Equal("Charlie (2)", CardOf("Charlie (2)").Text)
         Assert.Equal("GPS, Hoist, K9 Trailing", myperson(Index("Charlie (2)")).SkillsEquipment)
         Assert.Contains("Aircraft team Alpha (2) renamed Charlie (2)", LastLog)
+        ' A later edit gives the members only the text added to the team's comments.
+        For Each comments In {"Ridge (north)" & vbCrLf & "Camp 2", "Ridge (north)" & vbCrLf & "Camp 2" & vbCrLf & "Camp 3"}
+            EditOrRemove("Charlie (2)", "rdoEdit", 2)
+            Ui.Expect(GetType(frmEditTeam).Name, Sub(f)
+                                                     Ui.Field(f, "txtComments").Text = comments
+                                                     Ui.Click(f, "Accept")
+                                                 End Sub)
+            Ui.Run(Sub() DoubleClick(CardOf("Charlie (2)")))
+        Next
+        Assert.Equal("Ridge (north)~Camp 2~Camp 3", myperson(Index("Steel")).Comments)
 
         EditOrRemove("Charlie (2)", "rdoRemove", 0)
         Ui.Expect("Confirm remove Wiser, Bud from the team 'Charlie'?", "Yes")

@@ -162,6 +162,38 @@ Public Class ResourceFileTests
     End Sub
 
     <Fact>
+    Public Sub EditAndDeleteAfterAFilterKeepTheRowsFilteredOut()
+        Dim file = Stc("filtered", Line("Baker"), Line("Moss", "Placer"), Line("Zed"))
+        Dim edited As String() = Nothing
+        OpenView(file, Sub(v)
+                           For Each change In {"edit", "delete"}
+                               Ui.Expect("frmFindInDatabase", Later(Sub(f)
+                                                                       CType(Ui.Find(Of Control)(f, Function(c) TypeOf c Is ComboBox), ComboBox).SelectedItem = "Placer"
+                                                                       Ui.Click(f, "Accept")
+                                                                   End Sub))
+                               Pick(v, "mnuFindInAgency")
+                               Rows(v).Items(0).Selected = True
+                               If change = "edit" Then
+                                   Ui.Expect(GetType(frmAddNewCard).Name, Later(Sub(f)
+                                                                                     CType(Ui.Field(f, "txtComments"), TextBox).Text = "Night"
+                                                                                     Ui.Click(f, "Accept")
+                                                                                 End Sub))
+                                   Ui.Call(v, "lvwResults_DoubleClick", v, EventArgs.Empty)
+                                   edited = IO.File.ReadAllLines(file)
+                               Else
+                                   Ui.Expect("Confirm delete", "Yes")
+                                   Ui.Click(v, "Delete Resource")
+                               End If
+                           Next
+                       End Sub)
+        Assert.Equal({Line("Baker"), Line("Moss", "Placer", rest:="|||||||Night||True|"), Line("Zed")}, edited)
+        Assert.Equal({Line("Baker"), Line("Zed")}, IO.File.ReadAllLines(file))
+        Dim trash = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Trash", "files")
+        Array.ForEach(Directory.GetFiles(trash, Path.GetFileName(file) & ".*"), AddressOf IO.File.Delete)
+        Assert.Empty(Ui.Unexpected)
+    End Sub
+
+    <Fact>
     Public Sub FiltersKeepTheMatchingRowsAndShowAllBringsBackTheRest()
         Dim file = Stc("filter", Line("Baker", rest:="|||||Rope|EMT|||True|"), Line("Moss", "Placer", "Dozer", "|||||Saw|Medic|||False|"), Line("Zed", kind:="Helicopter", rest:="|||||Rope, Saw||||True|"))
         Dim found As New List(Of String)

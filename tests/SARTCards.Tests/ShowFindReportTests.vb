@@ -81,6 +81,9 @@ Public Class ShowFindReportTests
         Pick("frmSearch", "zebra")
         Ui.Expect("'zebra' not found", "OK")
         Ui.Menu("mnuSearchByLastName")
+        Pick("frmSearch", "(")
+        Ui.Expect("'(' is not a valid search", "OK")
+        Ui.Menu("mnuSearchByLastName")
     End Sub
 
     <Fact>
