@@ -27,9 +27,8 @@ Public Class frmAddCommentToLog
 
         ' ShowHelp takes a parent control, so a separate form with its control created is passed
         ' rather than this dialog.
-        Dim fakeform As Form = Globals.Form
-        fakeform.CreateControl()
-        Help.ShowHelp(fakeform, Globals.ApplicationFolder & Globals.HelpFileName, "mnuAddCommentToLog.htm")
+        Globals.Form.CreateControl()
+        Help.ShowHelp(Globals.Form, Globals.ApplicationFolder & Globals.HelpFileName, "mnuAddCommentToLog.htm")
 
     End Sub
 

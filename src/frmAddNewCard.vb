@@ -139,14 +139,13 @@ Public Class frmAddNewCard
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
 
-        Dim frm As Form = Globals.Form
 
         ' Create the form's control so that showhelp works.
-        frm.CreateControl()
+        Globals.Form.CreateControl()
 
         ' Display the form's help file.
         ' this is called with the form as a first parameter:
-        Help.ShowHelp(frm, ApplicationFolder & HelpFileName, "addnewresource.htm")
+        Help.ShowHelp(Globals.Form, ApplicationFolder & HelpFileName, "addnewresource.htm")
 
     End Sub
 

@@ -43,10 +43,9 @@ End Sub
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        Dim HelpControl As Form = Globals.Form
 
-        HelpControl.CreateControl()
-        Help.ShowHelp(HelpControl, ApplicationFolder & HelpFileName, _
+        Globals.Form.CreateControl()
+        Help.ShowHelp(Globals.Form, ApplicationFolder & HelpFileName, _
             "createorappend.htm")
 
     End Sub

@@ -148,9 +148,8 @@ Public Class frmCreateTeam
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
 
         ' Help.ShowHelp needs a parent control, so a form with a created handle is supplied.
-        Dim DummyForm As Form = Globals.Form
-        DummyForm.CreateControl()
-        Help.ShowHelp(DummyForm, ApplicationFolder & HelpFileName, "createteam.htm")
+        Globals.Form.CreateControl()
+        Help.ShowHelp(Globals.Form, ApplicationFolder & HelpFileName, "createteam.htm")
 
     End Sub
 

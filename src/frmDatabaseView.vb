@@ -127,9 +127,8 @@ Public Class frmDatabaseView
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
         ' Help.ShowHelp needs a parent control. The shared Form with its handle created serves as that
         ' parent.
-        Dim frm As Form = Globals.Form
-        frm.CreateControl()
-        Help.ShowHelp(frm, ApplicationFolder & HelpFileName, "mnuResourceFile.htm")
+        Globals.Form.CreateControl()
+        Help.ShowHelp(Globals.Form, ApplicationFolder & HelpFileName, "mnuResourceFile.htm")
     End Sub
     Private Sub btnAccept_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddResource.Click
         ' The loop below reopens the add dialog only while DialogReturn is still exactly 1 after
@@ -485,7 +484,7 @@ Public Class frmDatabaseView
         Dim temp As String
         ' A copy of the rows is walked, because rows are removed on the way.
         For Each lvi In New ArrayList(lvwDatabase.Items)
-            temp = CType(lvi.SubItems(column).Text, String)
+            temp = lvi.SubItems(column).Text
             ' The cell text is lowercased before matching but the pattern is not, so a pattern
             ' containing capitals matches no row.
             rcMatch = System.Text.RegularExpressions.Regex.Match(temp.ToLower, pattern)

@@ -93,9 +93,8 @@ Public Class frmEditOrRemove
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        Dim F As Form = Globals.Form
-        F.CreateControl()
-        System.Windows.Forms.Help.ShowHelp(F, ApplicationFolder & HelpFileName, "editorremove.htm")
+        Globals.Form.CreateControl()
+        System.Windows.Forms.Help.ShowHelp(Globals.Form, ApplicationFolder & HelpFileName, "editorremove.htm")
     End Sub
     Private Sub RemoveResourceFromTeam(ByVal resourcenumber As Integer, ByVal CrewIDtoRemove As String)
         Dim I, J As Integer

@@ -174,9 +174,8 @@ Public Class frmEditSearcher
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
         ' The shared form serves as the help owner; CreateControl gives it a window handle.
-        Dim myform As Form = Globals.Form
-        myform.CreateControl()
-        Help.ShowHelp(myform, ApplicationFolder & HelpFileName, "editsearcher.htm")
+        Globals.Form.CreateControl()
+        Help.ShowHelp(Globals.Form, ApplicationFolder & HelpFileName, "editsearcher.htm")
     End Sub
 
     Private Sub btnAccept_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAccept.Click

@@ -215,9 +215,8 @@ Public Class frmEditTeam
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
         ' ShowHelp needs a parent control, so a hidden form gets its control created just for
         ' that.
-        Dim hlpform As Form = Globals.Form
-        hlpform.CreateControl()
-        System.Windows.Forms.Help.ShowHelp(hlpform, ApplicationFolder + HelpFileName, "editteam.htm")
+        Globals.Form.CreateControl()
+        System.Windows.Forms.Help.ShowHelp(Globals.Form, ApplicationFolder + HelpFileName, "editteam.htm")
 
     End Sub
 

@@ -75,8 +75,7 @@ Public Class frmFindInDatabase
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        Dim MyForm As Form = Globals.Form
-        MyForm.CreateControl()
-        Help.ShowHelp(MyForm, ApplicationFolder & HelpFileName, "mnuResourceFile.htm")
+        Globals.Form.CreateControl()
+        Help.ShowHelp(Globals.Form, ApplicationFolder & HelpFileName, "mnuResourceFile.htm")
     End Sub
 End Class

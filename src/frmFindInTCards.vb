@@ -49,8 +49,7 @@ Public Class frmFindInTCards
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        Dim MyForm As Form = Globals.Form
-        MyForm.CreateControl()
-        Help.ShowHelp(MyForm, ApplicationFolder & HelpFileName, "mnufind.htm")
+        Globals.Form.CreateControl()
+        Help.ShowHelp(Globals.Form, ApplicationFolder & HelpFileName, "mnufind.htm")
     End Sub
 End Class

@@ -97,10 +97,9 @@ Public Class frmLog
     End Sub
 
     Private Sub mnuHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuHelp.Click
-        ' A new, unshown form serves as the parent for the help window.
-        Dim frmhelp As Form = Globals.Form
-        frmhelp.CreateControl()
-        Help.ShowHelp(frmhelp, ApplicationFolder & HelpFileName, "log.htm")
+        ' The shared, unshown form serves as the parent for the help window.
+        Globals.Form.CreateControl()
+        Help.ShowHelp(Globals.Form, ApplicationFolder & HelpFileName, "log.htm")
     End Sub
 
     

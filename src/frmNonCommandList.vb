@@ -129,9 +129,8 @@ Public Class frmNonCommandList
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
         ' ShowHelp is given the shared form with its handle created as the parent, not this dialog.
-        Dim foo As Form = Globals.Form
-        foo.CreateControl()
-        Help.ShowHelp(foo, ApplicationFolder & HelpFileName, "NonCommandstructure.htm")
+        Globals.Form.CreateControl()
+        Help.ShowHelp(Globals.Form, ApplicationFolder & HelpFileName, "NonCommandstructure.htm")
     End Sub
 
     Private Sub btnCheckAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCheckAll.Click

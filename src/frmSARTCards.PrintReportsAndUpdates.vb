@@ -48,9 +48,8 @@ Partial Public Class frmSARTCards
 	Private Sub mnuHelpTopics_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuHelpTopics.Click
 		' The hidden form is the owner window for the help viewer. CreateControl gives it a
 		' handle first.
-		Dim frm As Form = Globals.Form
-		frm.CreateControl()
-		Help.ShowHelp(frm, ApplicationFolder & HelpFileName, "main.htm")
+		Globals.Form.CreateControl()
+		Help.ShowHelp(Globals.Form, ApplicationFolder & HelpFileName, "main.htm")
 
 	End Sub
 
@@ -95,9 +94,8 @@ Partial Public Class frmSARTCards
 	End Sub
 
 	Private Sub mnuCredits_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCredits.Click
-		Dim frm As Form = Globals.Form
-		frm.CreateControl()
-		Help.ShowHelp(frm, ApplicationFolder & HelpFileName, "Credits.htm")
+		Globals.Form.CreateControl()
+		Help.ShowHelp(Globals.Form, ApplicationFolder & HelpFileName, "Credits.htm")
 
 	End Sub
 

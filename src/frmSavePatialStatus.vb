@@ -24,11 +24,10 @@ Public Class frmSavePatialStatus
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        Dim frm As Form = Globals.Form
 
         ' ShowHelp needs an owner control, so a handle is forced on this hidden form.
-        frm.CreateControl()
-        Help.ShowHelp(frm, ApplicationFolder & HelpFileName, "SavePartialStatus.htm")
+        Globals.Form.CreateControl()
+        Help.ShowHelp(Globals.Form, ApplicationFolder & HelpFileName, "SavePartialStatus.htm")
     End Sub
 
     Private Sub btnAccept_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAccept.Click

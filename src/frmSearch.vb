@@ -113,10 +113,9 @@ Public Class frmSearch
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        Dim frm As Form = Globals.Form
 
-        frm.CreateControl()
-        Help.ShowHelp(frm, ApplicationFolder & HelpFileName, "mnuFind.htm")
+        Globals.Form.CreateControl()
+        Help.ShowHelp(Globals.Form, ApplicationFolder & HelpFileName, "mnuFind.htm")
     End Sub
 
 End Class

@@ -248,10 +248,9 @@ Public Class frmSearchList
     End Sub
     Private Sub btnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnHelp.Click
         ' The shared "controlless" form provides a window handle for Help.ShowHelp.
-        Dim frmHelp As Form = Globals.Form
-        frmHelp.CreateControl()
+        Globals.Form.CreateControl()
         ' The path is joined by plain concatenation, so ApplicationFolder must end with a path
         ' separator.
-        Help.ShowHelp(frmHelp, ApplicationFolder + HelpFileName, "mnuFind.htm")
+        Help.ShowHelp(Globals.Form, ApplicationFolder + HelpFileName, "mnuFind.htm")
     End Sub
 End Class

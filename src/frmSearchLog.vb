@@ -71,9 +71,8 @@ Public Class frmSearchLog
         Next
     End Sub
     Private Sub btnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        Dim frmHelp As Form = Globals.Form
-        frmHelp.CreateControl()
-        Help.ShowHelp(frmHelp, ApplicationFolder + HelpFileName, "log.htm")
+        Globals.Form.CreateControl()
+        Help.ShowHelp(Globals.Form, ApplicationFolder + HelpFileName, "log.htm")
     End Sub
 
 End Class

@@ -103,8 +103,7 @@ Public Class frmSelectByAgency
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        Dim HelpForm As Form = Globals.Form
-        HelpForm.CreateControl()
-        Help.ShowHelp(HelpForm, ApplicationFolder & HelpFileName, "mnuSelectByAgency.htm")
+        Globals.Form.CreateControl()
+        Help.ShowHelp(Globals.Form, ApplicationFolder & HelpFileName, "mnuSelectByAgency.htm")
     End Sub
 End Class

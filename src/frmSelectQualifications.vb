@@ -14,9 +14,8 @@ Public Class frmSelectQualifications
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        Dim tempForm As Form = Globals.Form
-        tempForm.CreateControl()
-        Help.ShowHelp(tempForm, ApplicationFolder + HelpFileName, "mnuSelectQualifications.htm")
+        Globals.Form.CreateControl()
+        Help.ShowHelp(Globals.Form, ApplicationFolder + HelpFileName, "mnuSelectQualifications.htm")
     End Sub
 
     Private Sub btnAccept_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAccept.Click

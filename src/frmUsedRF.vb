@@ -48,11 +48,10 @@ Public Class frmUsedRF
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        Dim HelpForm As Form = Globals.Form
         ' CreateControl gives the shared form a window handle to act as the help window's
         ' parent.
-        HelpForm.CreateControl()
-        Help.ShowHelp(HelpForm, ApplicationFolder & HelpFileName, "usedRF.htm")
+        Globals.Form.CreateControl()
+        Help.ShowHelp(Globals.Form, ApplicationFolder & HelpFileName, "usedRF.htm")
     End Sub
 
     Private Sub btnAccept_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAccept.Click

@@ -57,9 +57,8 @@ Public Class frmUsedSkillsAndQuals
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
         ' The shared form with a created handle serves as the parent for the help window.
-        Dim Help As Form = Globals.Form
-        Help.CreateControl()
-        System.Windows.Forms.Help.ShowHelp(CType(Help, Control), ApplicationFolder & HelpFileName, "used.htm")
+        Globals.Form.CreateControl()
+        System.Windows.Forms.Help.ShowHelp(Globals.Form, ApplicationFolder & HelpFileName, "used.htm")
     End Sub
 
     Private Sub btnAccept_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAccept.Click
