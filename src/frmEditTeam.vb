@@ -384,7 +384,7 @@ Public Class frmEditTeam
     Private Sub AddLocationAndCommentToTeamMembers()
         Dim nIndex As Integer
         Dim nPerson As Integer
-        Dim sdate As String = ""
+        Dim sAddedComments As String = ""
         If myperson(mResourceNumber).CrewMembers.Count > 0 Then
             For nIndex = 0 To myperson(mResourceNumber).CrewMembers.Count - 1
                 nPerson = GetResourceNumber(CType(myperson(mResourceNumber).CrewMembers.Item(nIndex), Integer))
@@ -394,8 +394,8 @@ Public Class frmEditTeam
                     ' A member who already has comments gets only what RemoveString leaves of the
                     ' team's stored comments once the original text is taken out. A member with no
                     ' comments gets the whole team comment below.
-                    sdate = RemoveString(myperson(mResourceNumber).Comments, System.Text.RegularExpressions.Regex.Escape(ReplaceCRLFWithTwiddle(mOriginalComments)))
-                    myperson(nPerson).Comments &= sdate
+                    sAddedComments = RemoveString(myperson(mResourceNumber).Comments, System.Text.RegularExpressions.Regex.Escape(ReplaceCRLFWithTwiddle(mOriginalComments)))
+                    myperson(nPerson).Comments &= sAddedComments
                 Else
                     myperson(nPerson).Comments = myperson(mResourceNumber).Comments
                 End If
