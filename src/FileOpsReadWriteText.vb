@@ -378,8 +378,8 @@ Public Class FileOpsReadWriteText
 
 
     ''' <summary>
-    ''' Name after the last backslash or slash, cut at its first dot: "C:\Data\notes.old.txt" gives
-    ''' "notes". A path with neither is used whole.
+    ''' Name after the last backslash or slash, cut at its last dot: "C:\Data\notes.old.txt" gives
+    ''' "notes.old". A path with neither is used whole.
     ''' </summary>
     Private Function GetFileName(ByVal flname As String) As String
 
@@ -392,7 +392,7 @@ Public Class FileOpsReadWriteText
 
         GetFileName = flname.Substring(LastBackslashLocation + 1)
 
-        LastBackslashLocation = GetFileName.IndexOf(".")
+        LastBackslashLocation = GetFileName.LastIndexOf(".")
         If LastBackslashLocation <> -1 Then
             GetFileName = GetFileName.Substring(0, LastBackslashLocation)
         End If
@@ -400,8 +400,8 @@ Public Class FileOpsReadWriteText
     End Function
 
     ''' <summary>
-    ''' Text after the first dot of the last path part: "notes.TXT" gives "TXT", "notes.old.txt"
-    ''' gives "old.txt", no dot gives "". Dots in folder names are ignored.
+    ''' Text after the last dot of the last path part: "notes.TXT" gives "TXT", "notes.old.txt"
+    ''' gives "txt", no dot gives "". Dots in folder names are ignored.
     ''' </summary>
     Private Function GetExtension(ByVal flname As String) As String
 
@@ -414,7 +414,7 @@ Public Class FileOpsReadWriteText
 
         GetExtension = flname.Substring(LastBackslashLocation + 1)
 
-        LastBackslashLocation = GetExtension.IndexOf(".")
+        LastBackslashLocation = GetExtension.LastIndexOf(".")
         If LastBackslashLocation <> -1 Then
             GetExtension = GetExtension.Substring(LastBackslashLocation + 1)
         Else

@@ -84,8 +84,9 @@ Public Class IncidentFileTests
         Ui.Menu("mnuOpenResourceFile")
         Assert.Equal(0, NumberOfResources)
 
-        File.WriteAllLines(InFolder("people.stc"), {"Hardy|Ann|Hill SAR|Ground Searcher||||||||||True||", "Laurel|Stan|Hill SAR|K9||||||||||True||"})
-        Ui.ExpectFile(InFolder("people.stc"))
+        ' A dot in the name before the extension does not make the file "not valid".
+        File.WriteAllLines(InFolder("hill.people.stc"), {"Hardy|Ann|Hill SAR|Ground Searcher||||||||||True||", "Laurel|Stan|Hill SAR|K9||||||||||True||"})
+        Ui.ExpectFile(InFolder("hill.people.stc"))
         Ui.Expect("2 resources imported.", "OK")
         ExpectPeriod(5)
         Ui.Menu("mnuOpenResourceFile")
