@@ -360,6 +360,9 @@ notflip:    Sb(index) = TmpChar
         lbl = CommandLabels(whichrow, whichcolumn).ICSLabel
         CommandLabels(whichrow, whichcolumn).ICSLabel.BackColor = SetLabelColor(whichrow)
         CommandLabels(whichrow, whichcolumn).ICSLabel.Text = text
+        ' The title card is unassigned again, and its ID is the title's index, as at load.
+        CommandLabels(whichrow, whichcolumn).ICSLabel.Tag = "-1"
+        CommandLabels(whichrow, whichcolumn).ID = whichrow.ToString
         AddImageToLabel(CommandLabels(whichrow, whichcolumn).ICSLabel)
 
     End Sub
