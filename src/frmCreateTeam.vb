@@ -54,7 +54,8 @@ Public Class frmCreateTeam
                 MsgBox("No member resource")
                 Return
             End If
-            txtTeamName.Text = myperson(mTeamResourceNumber).Name
+            ' The name is shown without its " (n)" crew count, which Accept adds back.
+            txtTeamName.Text = RemoveParentheses(myperson(mTeamResourceNumber).Name)
             txtRadioFrequencyReceive.Text = myperson(mTeamResourceNumber).RadioFrequencyReceive
             txtRadioFrequencyTransmit.Text = myperson(mTeamResourceNumber).RadioFrequencyTransmit
             txtSkillsEquipment.Text = myperson(mTeamResourceNumber).SkillsEquipment
@@ -95,7 +96,8 @@ Public Class frmCreateTeam
             txtTeamName.Focus()
             Return
         End If
-        If IsNotUniqueTeamName(TeamName) Then
+        ' The team being edited does not clash with its own name; in create mode the index is -1.
+        If IsNotUniqueTeamName(TeamName, mTeamResourceNumber) Then
             MsgBox("The team name '" & TeamName & "' is already in use.  Please use a different one.", MsgBoxStyle.OKOnly _
                    Or MsgBoxStyle.Information _
                     Or MsgBoxStyle.ApplicationModal, Globals.Title)
@@ -124,6 +126,20 @@ Public Class frmCreateTeam
                            Or MsgBoxStyle.Information _
                             Or MsgBoxStyle.ApplicationModal, Globals.Title)
             txtComments.Focus()
+            Return
+        End If
+        ' In edit mode the team takes the edited fields in place, and its members its new name.
+        If Not mCreate Then
+            myperson(mTeamResourceNumber).Name = TeamName & " (" & myperson(mTeamResourceNumber).CrewMembers.Count & ")"
+            myperson(mTeamResourceNumber).RadioFrequencyReceive = txtRadioFrequencyReceive.Text.Trim
+            myperson(mTeamResourceNumber).RadioFrequencyTransmit = txtRadioFrequencyTransmit.Text.Trim
+            myperson(mTeamResourceNumber).SkillsEquipment = txtSkillsEquipment.Text
+            myperson(mTeamResourceNumber).Comments = ReplaceCRLFWithTwiddle(txtComments.Text.Trim)
+            For Each Member As String In myperson(mTeamResourceNumber).CrewMembers
+                myperson(GetResourceNumber(CInt(Member))).TeamName = TeamName
+            Next
+            Globals.labels(myperson(mTeamResourceNumber).Row, myperson(mTeamResourceNumber).Column).Text = myperson(mTeamResourceNumber).Name
+            Me.Close()
             Return
         End If
         MakeNewTeam(TeamName, cboList.Text, _
